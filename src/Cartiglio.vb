@@ -71,12 +71,12 @@ Public Class Cartiglio
         CorniceX2 = Val(TextBox3.Text)
         CorniceY2 = Val(TextBox4.Text)
 
-        ' The image goes through the clipboard: it is put there, EliminaCornice.c runs, and
+        ' The image goes through the clipboard: it is put there, EliminaCornice runs, and
         ' whatever image the clipboard then holds is read back as the cropped map. Any prior
         ' clipboard content is lost.
         Clipboard.SetImage(PNG(I).PNGImmagine)
 
-        Call EliminaCornice.c()
+        Call EliminaCornice.EliminaCornice()
 
         PNG(I).PNGImmagine = Clipboard.GetImage
 
@@ -139,7 +139,7 @@ Public Class Cartiglio
             'Non devo disegnare un bel nulla, solo salvare! Lo fa il BUTTONE!
             Clipboard.SetImage(PNG(I).PNGImmagine)
 
-            Call EliminaCornice.c()
+            Call EliminaCornice.EliminaCornice()
 
             PNG(I).PNGImmagine = Clipboard.GetImage
             SalvaImmagine_SC(I)

@@ -99,7 +99,7 @@ Module ConfiguraGrafica
         Form6.Dispose()
         Form7.Dispose()
         SpostaRaster.Dispose()
-        GestioneRaster.Dispose()
+        IncollaPNG.Dispose()
         AntiAliasing = 1
         AumentaPrecisione = -1
         Pregeo.ListaGaussx.Clear()

@@ -237,11 +237,11 @@ Partial Public Class Form1
                 Ridisegna2()
         End Select
     End Sub
-    Private Sub ToolStripButton22_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton22_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton22.Click
         ComandoTAG = ToolStripButton22.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
         ' This runs before the file dialog, so it takes effect even when the dialog is then
         ' cancelled.
         AzzeraVariabili()
@@ -329,29 +329,29 @@ Partial Public Class Form1
         Linea(LineaTot).Codice = D
         LineaTot = LineaTot + 1
     End Sub
-    Private Sub ElencoPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ElencoPuntiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ElencoPuntiToolStripMenuItem.Click
         ComandoTAG = ElencoPuntiToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub PuntoToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles PuntoToolStripMenuItem3.Click
         ComandoTAG = PuntoToolStripMenuItem3.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub ToolStripDropDownButton2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripDropDownButton2_Click(sender As Object, e As EventArgs) Handles ToolStripDropDownButton2.Click
     End Sub
-    Private Sub PuntoMedioToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoMedioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoMedioToolStripMenuItem.Click
         ComandoTAG = PuntoMedioToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub PuntoAllineatoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoAllineatoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoAllineatoToolStripMenuItem.Click
         ComandoTAG = PuntoAllineatoToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub PuntoSquadroToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntoSquadroToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntoSquadroToolStripMenuItem.Click
         ComandoTAG = PuntoSquadroToolStripMenuItem.Tag
         EseguiComandoTAG()
     End Sub
-    Private Sub PuntiViciniToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub PuntiViciniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PuntiViciniToolStripMenuItem.Click
         PuntiViciniEstratto()
     End Sub
     Sub PuntiViciniEstratto()
@@ -378,7 +378,9 @@ Partial Public Class Form1
         Dim CartellaSystem As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
         Process.Start(CartellaSystem & "\NOTEPAD.EXE", NomeFile)
     End Sub
-    Private Sub ParticelleAdiacentiToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ParticelleAdiacentiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ParticelleAdiacentiToolStripMenuItem.Click
         VerificaParticelleAdiacenti()
+    End Sub
+    Sub VerificaParticelleAdiacenti()
     End Sub
 End Class

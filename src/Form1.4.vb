@@ -3,14 +3,14 @@ Partial Public Class Form1
 
     'Richiesto da Progettazione Windows Form
 
-    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         ' Val reads only "." as the decimal separator, and ToString may write "," under some
         ' cultures. Replacing it keeps the next click from reading "1,1" as 1. Example: 10 becomes
         ' 11.
         ToolStripTextBox1.Text = (Val(ToolStripTextBox1.Text) * 1.1).ToString.Replace(",", ".")
     End Sub
 
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         ' Same decimal-separator rule as the increase button. Example: 10 becomes 9.
         ToolStripTextBox1.Text = (Val(ToolStripTextBox1.Text) * 0.9).ToString.Replace(",", ".")
     End Sub
@@ -18,7 +18,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem21_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem21_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem21.Click
         ' Only steps forward while a later saved state exists. On the last state the index stays
         ' unchanged.
         If ArchivioEntita.SorryIndice < ArchivioEntita.SorryCount - 1 Then
@@ -43,23 +43,23 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ToolStripMenuItem23_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem23_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem23.Click
 
         ComandoTAG = "Elimina_punto_EStratto"
         EseguiComandoTAG() : Exit Sub
 
     End Sub
 
-    Private Sub ToolStripMenuItem24_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem24_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click
         ComandoTAG = "Info_Area"
         EseguiComandoTAG() : Exit Sub
     End Sub
 
-    Private Sub ToolStripMenuItem25_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem25_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem25.Click
         InfoAree()
     End Sub
 
-    Private Sub Form1_DragEnter(sender As Object, e As DragEventArgs)
+    Private Sub Form1_DragEnter(sender As Object, e As DragEventArgs) Handles Me.DragEnter
 
         ' Allow the drop when files are dragged onto the form
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then

@@ -104,6 +104,8 @@ Module Module1
     Public NumeroParticelle As Integer
     Public NumeroParticelleP As Integer
     Public IndiceEstratto As Integer = 0
+    Public ContinuaSiNo As Integer
+    Public TipologiaCSV As Integer
 
 
 Sub ApriEstratto()

@@ -1,0 +1,167 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        CreaCartellaOK_Geo()
+        ' Un file sulla riga di comando si apre come da Apri Estratto, senza finestra di dialogo.
+        If My.Application.CommandLineArgs.Count > 0 Then
+            Commando = UCase(My.Application.CommandLineArgs(0))
+            ToolStripMenuItem2_Click(sender, e)
+        End If
+    End Sub
+
+    Private Sub PrimoStatoAnnulla()
+        ' L'estratto appena aperto è il primo stato, così la prima modifica si può annullare.
+        Sorry.Clear()
+        SorryCount = 0
+        SorryIndice = -1
+        Salvaundo()
+    End Sub
+
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+        ApriEstratto()
+        CaricaEstrattoOriginale()
+        Zoom_Tutto()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
+        ApriModulistica()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
+        ApriEstrattoXYZ()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem10.Click
+        CreaEstrattodaEXCEL()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
+        ApriEstrattoAGG()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
+        ApriEstrattoSMP()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
+        ApriEstrattoXMP()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
+        ApriEstrattoDat()
+        CaricaEstrattoOriginale()
+        Zoom_Tutto()
+        PrimoStatoAnnulla()
+    End Sub
+
+    Private Sub ChiudiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChiudiToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    Private Sub SchermoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SchermoToolStripMenuItem.Click
+        ScattaUnaFoto()
+    End Sub
+
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
+        IncollaPNG.Show()
+    End Sub
+
+    Private Sub INFOIMMAGINEToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles INFOIMMAGINEToolStripMenuItem.Click
+        InfoImmagine.Show()
+    End Sub
+
+    Private Sub SpostaRasterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SpostaRasterToolStripMenuItem.Click
+        SpostaRaster.Show()
+    End Sub
+
+    Private Sub FinestraXCartiglioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FinestraXCartiglioToolStripMenuItem.Click
+        Cartiglio.Show()
+    End Sub
+
+    Private Sub AffiancaOrizzontale_Click(sender As Object, e As EventArgs) Handles AffiancaToolStripMenuItem.Click, AffiancaOrizzontaleToolStripMenuItem1.Click
+        Zoom_Orizzontale()
+    End Sub
+
+    Private Sub AffiancaVerticale_Click(sender As Object, e As EventArgs) Handles AffiancaVerticaleToolStripMenuItem.Click, AffiancaVerticaleToolStripMenuItem1.Click
+        zoom_verticale()
+    End Sub
+
+    Private Sub AffiancaStep2_Click(sender As Object, e As EventArgs) Handles AffiancaStep2ToolStripMenuItem.Click, AffiancaStep2ToolStripMenuItem1.Click
+        zoom_step2()
+    End Sub
+
+    Private Sub AffiancaStep3_Click(sender As Object, e As EventArgs) Handles AffiancaStep3ToolStripMenuItem.Click, AffiancaStep3ToolStripMenuItem1.Click
+        zoom_step3()
+    End Sub
+
+    Private Sub DALVOLIXWebArchiveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DALVOLIXWebArchiveToolStripMenuItem.Click
+        DALVOLIX.Show()
+    End Sub
+
+    Private Sub GestioneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GestioneToolStripMenuItem.Click
+        PlanimetrieGestione.Show()
+    End Sub
+
+    Private Sub SalvaModificheToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SalvaModificheToolStripMenuItem.Click
+        SalvaModifiche()
+    End Sub
+
+    Private Sub ToolStripMenuItem19_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem19.Click
+        ComandoTAG = ToolStripMenuItem19.Tag
+        EseguiComandoTAG()
+    End Sub
+
+    Private Sub ToolStripMenuItem20_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem20.Click
+        ComandoTAG = ToolStripMenuItem20.Tag
+        EseguiComandoTAG()
+    End Sub
+
+    Private Sub Form1_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
+        Commando = UCase(e.Data.GetData(DataFormats.FileDrop)(0))
+        ToolStripMenuItem2_Click(sender, e)
+    End Sub
+
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        SalvaModificheEstratto()
+    End Sub
+
+    Private Sub PictureBox1_Resize(sender As Object, e As EventArgs) Handles PictureBox1.Resize
+        Ridisegna2()
+    End Sub
+
+    Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
+        ' Il tasto destro trascina la vista (PAN Dinamico); il sinistro passa il clic al comando attivo.
+        PosizMouX = e.X
+        PosizMouY = e.Y
+        If e.Button = MouseButtons.Left Then
+            IncrocioX = e.X
+            IncrocioY = e.Y
+            IncrocioXX = CentroX + e.X / Scala
+            IncrocioYY = CentroY - e.Y / Scala
+            EseguiClick()
+        End If
+    End Sub
+
+    Private Sub PictureBox1_MouseMove(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseMove
+        CursoreX = CentroX + e.X / Scala
+        CursoreY = CentroY - e.Y / Scala
+        ToolStripStatusLabel1.Text = "E " & Replace(Format(CursoreX, "0.000"), ",", ".")
+        ToolStripStatusLabel2.Text = "N " & Replace(Format(CursoreY, "0.000"), ",", ".")
+        If e.Button = MouseButtons.Right Then
+            CentroX = CentroX - (e.X - PosizMouX) / Scala
+            CentroY = CentroY + (e.Y - PosizMouY) / Scala
+            PosizMouX = e.X
+            PosizMouY = e.Y
+            Ridisegna2()
+        End If
+    End Sub
+
+End Class

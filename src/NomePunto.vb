@@ -1,0 +1,3 @@
+Public Class NomePunto
+
+End Class

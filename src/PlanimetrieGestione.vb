@@ -1,0 +1,3 @@
+Public Class PlanimetrieGestione
+
+End Class

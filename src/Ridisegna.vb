@@ -1,0 +1,6 @@
+Module Ridisegna
+
+    Public Sub Ridisegna2()
+    End Sub
+
+End Module
