@@ -2,6 +2,10 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Sotto Mono la barra di destra resta orizzontale e il pannello in alto si dimensiona male,
+        ' coprendo i menu: la barra si impila in verticale e il pannello tiene l'altezza delle sue righe.
+        ToolStrip5.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
+        ToolStripContainer1.TopToolStripPanel.AutoSize = False
         CreaCartellaOK_Geo()
         ' Un file sulla riga di comando si apre come da Apri Estratto, senza finestra di dialogo.
         If My.Application.CommandLineArgs.Count > 0 Then
