@@ -1,0 +1,19 @@
+' Stand-in for OK_SalvaIstantanea.exe, started beside the program after it puts an image on the
+' clipboard: saves that image as PNG to the file named by OK_SALVAISTANTANEA or, without it, to
+' the file chosen in a Save dialog.
+Module SalvaIstantanea
+
+    <STAThread>
+    Sub Main()
+        Dim Immagine As Image = Clipboard.GetImage()
+        If Immagine Is Nothing Then Exit Sub
+        Dim NomeFile As String = Environ("OK_SALVAISTANTANEA")
+        If NomeFile = "" Then
+            Dim Salva As New SaveFileDialog With {.Title = "Salva Istantanea", .Filter = "PNG (*.PNG)|*.PNG", .FileName = "Istantanea.PNG"}
+            If Salva.ShowDialog() <> DialogResult.OK Then Exit Sub
+            NomeFile = Salva.FileName
+        End If
+        Immagine.Save(NomeFile, Imaging.ImageFormat.Png)
+    End Sub
+
+End Module
