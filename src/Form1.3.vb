@@ -382,5 +382,25 @@ Partial Public Class Form1
         VerificaParticelleAdiacenti()
     End Sub
     Sub VerificaParticelleAdiacenti()
+        Dim N As Long
+        Dim M As Long
+        Dim Coppia As String
+        Dim Stringa As String
+        Dim NomeFile As String
+        Stringa = "Verifica Particelle Adiacenti" & vbCrLf & vbCrLf
+        ' Two parcels are adjacent when a side of one joins the same two points as a side of the
+        ' other, in either direction. Each pair is written once.
+        For N = 0 To NumeroLinee - 2
+            For M = N + 1 To NumeroLinee - 1
+                If (Linea1(N) = Linea1(M) And Linea2(N) = Linea2(M)) Or (Linea1(N) = Linea2(M) And Linea2(N) = Linea1(M)) Then
+                    Coppia = Split(NomeLinea(N), " ")(0) & "-" & Split(NomeLinea(M), " ")(0)
+                    If Split(NomeLinea(N), " ")(0) <> Split(NomeLinea(M), " ")(0) And InStr(Stringa, vbCrLf & Coppia & vbCrLf) = 0 Then Stringa = Stringa & Coppia & vbCrLf
+                End If
+            Next M
+        Next N
+        My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO.TXT", Stringa, False, System.Text.Encoding.ASCII)
+        NomeFile = CartellaOK_Geo & "\TEMP\INFO.TXT"
+        Dim CartellaSystem As String = Environment.GetFolderPath(Environment.SpecialFolder.System)
+        Process.Start(CartellaSystem & "\NOTEPAD.EXE", NomeFile)
     End Sub
 End Class
