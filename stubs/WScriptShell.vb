@@ -13,7 +13,7 @@ Public Class WScriptShell
         Public TargetPath As String
 
         Public Sub Save()
-            My.Computer.FileSystem.WriteAllText(NomeFile, TargetPath, False)
+            IO.File.WriteAllText(NomeFile, TargetPath)
         End Sub
     End Class
 

@@ -1,12 +1,16 @@
 ' Stand-in for OK_SalvaIstantanea.exe, started beside the program after it puts an image on the
 ' clipboard: saves that image as PNG to the file named by OK_SALVAISTANTANEA or, without it, to
-' the file chosen in a Save dialog.
+' the file chosen in a Save dialog. Under Mono the clipboard does not pass images to another
+' process, so there it finds none and says so.
 Module SalvaIstantanea
 
     <STAThread>
     Sub Main()
         Dim Immagine As Image = Clipboard.GetImage()
-        If Immagine Is Nothing Then Exit Sub
+        If Immagine Is Nothing Then
+            MsgBox("Nessuna immagine negli appunti.")
+            Exit Sub
+        End If
         Dim NomeFile As String = Environ("OK_SALVAISTANTANEA")
         If NomeFile = "" Then
             Dim Salva As New SaveFileDialog With {.Title = "Salva Istantanea", .Filter = "PNG (*.PNG)|*.PNG", .FileName = "Istantanea.PNG"}
