@@ -21,7 +21,7 @@ Friend Module Dati
         "6|INQUADRAMENTO|1040.000|1990.000|0.5|0|0|0|" & vbCrLf
 
     ''' <summary>Scrive ESTRATTO.EMP e ESTRATTO.PNG (120 x 100 px) in una cartella nuova e rende il
-    ''' percorso dell'EMP in maiuscolo, come lo passa il programma.</summary>
+    ''' percorso dell'EMP.</summary>
     Public Function ScriviEstratto(Optional Testo As String = EMP_PROVA) As String
         Dim Cartella = Path.Combine(Path.GetTempPath(), "okgeo" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Cartella)
