@@ -5,10 +5,11 @@ Imports System.Net
 Public Class DALVOLIX
     Public EMPFile As String
 
-    Dim url As String = "https://archivio.example/ARCHIVIOESTRATTI/"
+    Dim url As String = System.Configuration.ConfigurationManager.AppSettings("ArchivioDALVOLIX")
 
     Private Sub DALVOLIX_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Sigle As Object
+        Prosigle = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath + "\Prosigle.txt")
         Sigle = Split(Prosigle, vbCrLf)
         Dim NomeComune As String
         Dim indice As Long
@@ -30,7 +31,7 @@ Public Class DALVOLIX
         Using client As New WebClient()
             Try
                 Dim fileList As String = client.DownloadString(url1)
-                Dim files As String() = fileList.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                Dim files As String() = fileList.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
 
                 ' Popola la lista con gli elementi della pagina web
                 For i As Long = 1 To files.Length - 1
@@ -60,7 +61,7 @@ Public Class DALVOLIX
         Using client As New WebClient()
             Try
                 Dim fileList As String = client.DownloadString(url1)
-                Dim files As String() = fileList.Split(New String() {Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries)
+                Dim files As String() = fileList.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
 
                 ' Popola la lista con gli elementi della pagina web
                 For k As Integer = 1 To files.Length - 1
@@ -75,7 +76,7 @@ Public Class DALVOLIX
 
         ' The local folder is named after the first two characters of the province, matching the
         ' folders made at load.
-        For Each f As String In My.Computer.FileSystem.GetFiles(OK_Geo.CartellaOK_Geo + "\dalvolix\" + Mid(ListaCartelle.Items(ListaCartelle.SelectedIndex), 1, 2) + "\")
+        For Each f As String In My.Computer.FileSystem.GetFiles(OK_Geo.CartellaOK_Geo + "\DALVOLIX\" + Mid(ListaCartelle.Items(ListaCartelle.SelectedIndex), 1, 2) + "\")
             ' Ottieni l'estensione del file
             Dim estensione As String = Path.GetExtension(f)
 
@@ -237,9 +238,9 @@ Public Class DALVOLIX
     End Sub
 
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
-        Dim ftpServer As String = "ftp://archivio.example/archivio.example/ARCHIVIOESTRATTI"
-        Dim ftpUsername As String = "<FTP_USERNAME>"
-        Dim ftpPassword As String = "<FTP_PASSWORD>"
+        Dim ftpServer As String = System.Configuration.ConfigurationManager.AppSettings("FtpDALVOLIX")
+        Dim ftpUsername As String = System.Configuration.ConfigurationManager.AppSettings("FtpUtenteDALVOLIX")
+        Dim ftpPassword As String = System.Configuration.ConfigurationManager.AppSettings("FtpPasswordDALVOLIX")
 
         Form5.Show()
         Dim Valore As Integer = ListBox3.Items.Count()

@@ -1640,14 +1640,14 @@ Sub Rigenerazione()
     PNG(RasterTot).ScalaPNG = ScalaImmagine
     PNG(RasterTot).EMP = EMP
 
-    FileRemoto = CartellaOK_Geo & "\temp\" & Path.ChangeExtension(NomeEstratto, "PNG")
-    FileLocale = CartellaOK_Geo & "\dalvolix\" & Mid(NomeEstratto, 1, 2) & "\" & Path.ChangeExtension(NomeEstratto, "PNG")
+    FileRemoto = CartellaOK_Geo & "\TEMP\" & Path.ChangeExtension(NomeEstratto, "PNG")
+    FileLocale = CartellaOK_Geo & "\DALVOLIX\" & Mid(NomeEstratto, 1, 2) & "\" & Path.ChangeExtension(NomeEstratto, "PNG")
     ' If the entry already exists in the archive, nothing is written, but the raster entry is
     ' still added and points at the archive path.
     If Dir$(FileLocale) <> "" Then
         MsgBox("Estratto esistente in archivio!" & vbCrLf & vbCrLf & FileLocale)
     Else
-        PNG(RasterTot).PNGImmagine.Save(FileRemoto)
+        PNG(RasterTot).PNGImmagine.Save(Path.GetFullPath(FileRemoto))
         MakeTrasparent()
         My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(FileLocale, "EMP"), PNG(RasterTot).EMP, False, System.Text.Encoding.ASCII)
     End If

@@ -1,0 +1,209 @@
+Imports System.Net.Sockets
+Imports System.Reflection
+
+''' <summary>
+''' La finestra DALVOLIX contro i due servitori di prova su 127.0.0.1 (porte di tests/App.config):
+''' stubs/archivio/archivio.py su una copia della cartella dati e pyftpdlib sulla stessa copia.
+''' </summary>
+Public Class ProveDalvolix
+    Implements IDisposable
+
+    Private ReadOnly Web As String = Path.Combine(Path.GetTempPath(), "archivio" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly Servitori As New List(Of Process)
+    Private ReadOnly Messaggi As New List(Of String)
+
+    Sub New()
+        Dim Stubs = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/archivio"))
+        FileIO.FileSystem.CopyDirectory(Path.Combine(Stubs, "dati"), Web)
+        Avvia(Path.Combine(Stubs, "archivio.py") & " 38741 " & Web, 38741)
+        Avvia("-m pyftpdlib -i 127.0.0.1 -p 38742 -w -u dalvolix -P prova -d " & Web, 38742)
+        Esegui(Sub() If Directory.Exists(Cartella & "/DALVOLIX") Then Directory.Delete(Cartella & "/DALVOLIX", True))
+    End Sub
+
+    Private Sub Avvia(Argomenti As String, Porta As Integer)
+        Servitori.Add(Process.Start(New ProcessStartInfo("/usr/bin/python3", Argomenti) With {.UseShellExecute = False, .RedirectStandardError = True}))
+        For i = 1 To 100
+            Try
+                Using New TcpClient("127.0.0.1", Porta)
+                End Using
+                Return
+            Catch ex As SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ferma()
+        Esegui(Sub() OK_GeoVisualizzaAnteprima.My.MyProject.Forms.DALVOLIX.Dispose())
+        Directory.Delete(Web, True)
+    End Sub
+
+    Private Sub Ferma()
+        For Each P In Servitori
+            If Not P.HasExited Then P.Kill() : P.WaitForExit()
+        Next
+    End Sub
+
+    ''' <summary>Un file del servitore web o dell'archivio locale, copia del PNG di prova.</summary>
+    Private Sub Metti(Dove As String, Nome As String)
+        Directory.CreateDirectory(Dove)
+        File.Copy(Path.Combine(Web, "PD", "PD_12345_F1_INTERO.PNG"), Path.Combine(Dove, Nome), True)
+    End Sub
+
+    ''' <summary>Apre la finestra dal menu e sceglie la provincia PD.</summary>
+    Private Function Apri() As DALVOLIX
+        Principale.DALVOLIXWebArchiveToolStripMenuItem.PerformClick()
+        Dim F = OK_GeoVisualizzaAnteprima.My.MyProject.Forms.DALVOLIX
+        F.ListaCartelle.SelectedItem = "PD"
+        Return F
+    End Function
+
+    ''' <summary>Una risposta che annota il testo della finestra di messaggio e la chiude.</summary>
+    Private Function Annota() As Action(Of Form)
+        Return Sub(f)
+                   Dim C = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   Messaggi.Add(If(C Is Nothing, f.Text, C.GetValue(f)))
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    ''' <summary>Le voci di un elenco in ordine (l'elenco locale viene nell'ordine del disco).</summary>
+    Private Function Voci(L As ListBox) As String
+        Return String.Join(",", L.Items.Cast(Of String).OrderBy(Function(V) V))
+    End Function
+
+    <Fact>
+    Sub AperturaElencaLeProvinceECreaLeCartelleLocali()
+        Esegui(Sub()
+                   Principale.DALVOLIXWebArchiveToolStripMenuItem.PerformClick()
+                   Dim F = OK_GeoVisualizzaAnteprima.My.MyProject.Forms.DALVOLIX
+                   Assert.Equal("PD", Voci(F.ListaCartelle))
+                   Assert.Equal(107, Directory.GetDirectories(Cartella & "/DALVOLIX").Length)
+                   Assert.True(Directory.Exists(Cartella & "/DALVOLIX/PD"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ProvinciaElencaWebArchivioSoloLocaliECodici()
+        Metti(Web & "/PD", "PD_67890_F2.PNG")
+        Metti(Web & "/PD", "PD_12345_F3.PNG")
+        Esegui(Sub()
+                   Metti(Cartella & "/DALVOLIX/PD", "PD_12345_F1_INTERO.PNG")
+                   Metti(Cartella & "/DALVOLIX/PD", "PD_99999_F9.PNG")
+                   File.WriteAllText(Cartella & "/DALVOLIX/PD/PD_99999_F9.EMP", "")
+                   Dim F = Apri()
+                   Assert.Equal("PD_12345_F1_INTERO.PNG,PD_12345_F3.PNG,PD_67890_F2.PNG", Voci(F.ListaImmagini))
+                   Assert.Equal("PD_12345_F1_INTERO.PNG,PD_99999_F9.PNG", Voci(F.ListBox2))
+                   Assert.Equal("PD_99999_F9.PNG", Voci(F.ListBox3))
+                   Assert.Equal("12345,67890", Voci(F.ListBox4))
+                   Assert.Equal("Mappe WeB : 3 Archivio : 2", F.ToolStripLabel1.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ImmagineCaricaPNGedEMPSenzaRigheDitta()
+        Esegui(Sub()
+                   Dim F = Apri()
+                   F.ListaImmagini.SelectedIndex = 0
+                   Assert.Equal(1, Module1.MancaImmagine)
+                   Assert.Equal(120, Module1.BitMap.Width)
+                   Assert.DoesNotContain("DITTA", Module1.EMP)
+                   Assert.Contains("6|INQUADRAMENTO|", Module1.EMP)
+                   Assert.Equal(8, Module1.PuntoNumero)
+                   Assert.Equal(4, Module1.NumeroFabb)
+                   Assert.Equal(1990.0, Module1.PosBitmapX)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub CodiceFiltraLElenco()
+        Metti(Web & "/PD", "PD_67890_F2.PNG")
+        Esegui(Sub()
+                   Dim F = Apri()
+                   F.ListBox4.SelectedItem = "67890"
+                   GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.ListBox4, {EventArgs.Empty})
+                   Assert.Equal("PD_67890_F2.PNG", Voci(F.ListaImmagini))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub InteroTieneSoloGliInteri()
+        Metti(Web & "/PD", "PD_67890_F2.PNG")
+        Metti(Web & "/PD", "PD_67890_F3_intero.PNG")
+        Esegui(Sub()
+                   Dim F = Apri()
+                   F.ToolStripButton6.PerformClick()
+                   Assert.Equal("PD_12345_F1_INTERO.PNG,PD_67890_F3_intero.PNG", Voci(F.ListaImmagini))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub CopiaArchiviaLEstrattoEAvvisaSeGiaPresente()
+        Esegui(Sub()
+                   Dim F = Apri()
+                   Dim Raster = RasterTot
+                   F.ListaImmagini.SelectedIndex = 0
+                   F.ToolStripButton2.PerformClick()
+                   Dim Locale = Cartella & "/DALVOLIX/PD/PD_12345_F1_INTERO"
+                   Assert.True(File.Exists(Cartella & "/TEMP/PD_12345_F1_INTERO.PNG"))
+                   Assert.DoesNotContain("DITTA", File.ReadAllText(Locale & ".EMP"))
+                   Assert.Contains("8|PF01|", File.ReadAllText(Locale & ".EMP"))
+                   Assert.Equal(Raster + 1, RasterTot)
+
+                   File.Delete(Locale & ".EMP")
+                   Metti(Cartella & "/DALVOLIX/PD", "PD_12345_F1_INTERO.PNG")
+                   F.ListaImmagini.SelectedIndex = -1
+                   F.ListaImmagini.SelectedIndex = 0
+                   Rispondi(Annota())
+                   F.ToolStripButton2.PerformClick()
+                   Assert.StartsWith("Estratto esistente in archivio!", Messaggi.Single())
+                   Assert.False(File.Exists(Locale & ".EMP"))
+                   Assert.Equal(Raster + 2, RasterTot)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub RifareAzzeraIlDisegno()
+        Esegui(Sub()
+                   Metti(Cartella & "/DALVOLIX/PD", "PD_99999_F9.PNG")
+                   Dim F = Apri()
+                   F.ListaImmagini.SelectedIndex = 0
+                   F.ToolStripButton2.PerformClick()
+                   F.ToolStripButton7.PerformClick()
+                   Assert.Equal(0, RasterTot)
+                   Assert.Equal(0, Module1.PuntoNumero)
+                   Assert.Equal(0, PuntoTot)
+                   Assert.Equal(0, Module1.MancaImmagine)
+                   Assert.Equal(0, F.ListBox2.Items.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub AllineaArchivioCaricaISoloLocaliConLoroEMP()
+        Esegui(Sub()
+                   Metti(Cartella & "/DALVOLIX/PD", "PD_99999_F9.PNG")
+                   File.WriteAllText(Cartella & "/DALVOLIX/PD/PD_99999_F9.EMP", "8|P1|1|2|1|" & vbCrLf)
+                   Dim F = Apri()
+                   Rispondi(Annota())
+                   F.ToolStripButton5.PerformClick()
+                   Assert.Equal("Fatto!", Messaggi.Single())
+                   Assert.Equal(File.ReadAllBytes(Cartella & "/DALVOLIX/PD/PD_99999_F9.PNG"), File.ReadAllBytes(Web & "/PD/PD_99999_F9.PNG"))
+                   Assert.Equal("8|P1|1|2|1|" & vbCrLf, File.ReadAllText(Web & "/PD/PD_99999_F9.EMP"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ServerFermoMostraLErroreELaFinestraResta()
+        Ferma()
+        Esegui(Sub()
+                   Rispondi(Annota())
+                   Principale.DALVOLIXWebArchiveToolStripMenuItem.PerformClick()
+                   Dim F = OK_GeoVisualizzaAnteprima.My.MyProject.Forms.DALVOLIX
+                   Assert.StartsWith("Errore durante il download della pagina:", Messaggi.Single())
+                   Assert.Equal(0, F.ListaCartelle.Items.Count)
+                   Assert.True(F.Visible)
+               End Sub)
+    End Sub
+
+End Class
