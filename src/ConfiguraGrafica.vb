@@ -133,6 +133,8 @@ Module ConfiguraGrafica
                 CzSP(4) = TempEstrattoScala
                 .EstrattoINQUADRAMENTO = Join(CzSP, "|")
             End If
+            ' The rows just added are joined back into .Estratto before it is written.
+            ComponiEstratto()
             Dim NomeFile As String = Form1.Text
 
             ' Extracts opened from a raster get a new .EMP name, and the .PNG beside the current
@@ -167,8 +169,6 @@ Module ConfiguraGrafica
                 NumeroAnteprimaContorno = 0
             End If
         End With
-
-        ComponiEstratto()
 
     End Sub
     Public Sub IlPiuVicinoPunto()
@@ -653,11 +653,12 @@ Module ConfiguraGrafica
 
         Dim DX, DY As Double
 
+        ' Slot AnteprimaContorno(NumeroAnteprimaContorno), one past the last vertex, is set to the
+        ' first vertex, so the loop below closes on it. An index left there by an earlier outline
+        ' could name one of these vertices and move it while the sum reads it.
+        AnteprimaContorno(NumeroAnteprimaContorno) = AnteprimaContorno(0)
         DX = PuntoX(AnteprimaContorno(NumeroAnteprimaContorno))
         DY = PuntoY(AnteprimaContorno(NumeroAnteprimaContorno))
-        ' Slot AnteprimaContorno(NumeroAnteprimaContorno), one past the last vertex, holds
-        ' whatever index was left there. The point it names is borrowed here to close the loop and
-        ' restored below, so nothing in between may read that point.
         PuntoX(AnteprimaContorno(NumeroAnteprimaContorno)) = PuntoX(AnteprimaContorno(0))
         PuntoY(AnteprimaContorno(NumeroAnteprimaContorno)) = PuntoY(AnteprimaContorno(0))
         ' Trapezoid sum of (y1 + y2) / 2 * (x2 - x1) over each edge. For the square
