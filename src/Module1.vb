@@ -173,10 +173,10 @@ Sub ApriEstratto()
     ' PDF forms are read as text and exploded, and no EMP or PNG is loaded for them.
     If Estensione = "PDF" Then
         Form1.Text = "OK_GeoVisualizza - " & NomeEstratto
-        If My.Computer.FileSystem.FileExists(NomeEstratto) Then Modulistica = My.Computer.FileSystem.ReadAllText(NomeEstratto)
+        If My.Computer.FileSystem.FileExists(NomeEstratto) Then PDF_Modulistica = My.Computer.FileSystem.ReadAllText(NomeEstratto)
+        ' The libretto .DAT is written beside NomeDelFile; the caller then loads and zooms.
+        NomeDelFile = NomeEstratto
         EsplodiPDFPubblico()
-        CaricaEstrattoOriginale()
-        Zoom_Tutto()
         Exit Sub
     End If
 
@@ -315,14 +315,14 @@ Sub ApriEstrattoXYZ()
 
     Estratto = EstrattoXYZ
 
-    Commando = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP"
+    Commando = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
     My.Computer.FileSystem.WriteAllText(Commando, Estratto, False, System.Text.Encoding.ASCII)
 
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
         ImportaMappaPNG()
     Else
         Dim NettoJ As String
-        NettoJ = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG"
+        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
         ' A 1×1 placeholder PNG is saved so that ApriEstratto finds an image beside the working
         ' extract.
         Dim Bitmap1 = New Bitmap(1, 1)
@@ -444,7 +444,8 @@ Sub ApriEstrattoCSV()
         End Select
 
         If i = 0 Then
-            Inquadramento = Trim(Match(1)) & "|" & Trim(Match(2))
+            ' North then East, in the same order as the point row above.
+            Inquadramento = Trim(Match(1 + TipologiaCSV)) & "|" & Trim(Match(2 - TipologiaCSV))
         End If
 
         Split(i) = Commando
@@ -458,7 +459,7 @@ Sub ApriEstrattoCSV()
 
     Estratto = EstrattoCSV
 
-    Commando = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\temp\Estratto.EMP"
+    Commando = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
 
     My.Computer.FileSystem.WriteAllText(Commando, Estratto, False, System.Text.Encoding.ASCII)
 
@@ -466,7 +467,7 @@ Sub ApriEstrattoCSV()
         ImportaMappaPNG()
     Else
         Dim NettoJ As String
-        NettoJ = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\temp\Estratto.PNG"
+        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
         Dim Bitmap1 = New Bitmap(1, 1)
         Form1.PictureBox5.Image = Bitmap1
         Form1.PictureBox5.Image.Save(NettoJ)
@@ -505,13 +506,12 @@ Sub ApriEstrattoXMP()
 
     Form1.Text = Commando
 
-    ' Replace changes every ".XMP" in the path, not just the extension. A PNG with the same base
-    ' name must exist, or FileCopy throws.
-    MapPNG = Replace(UCase(Commando), ".XMP", ".PNG")
+    ' A PNG with the same base name must exist, or FileCopy throws.
+    MapPNG = Path.ChangeExtension(Commando, "PNG")
 
     EliminaEstrattoInDocumenti()
-    FileCopy(Commando, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.XMP")
-    FileCopy(MapPNG, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG")
+    FileCopy(Commando, Path.GetFullPath(CartellaOK_Geo & "\Estratto.XMP"))
+    FileCopy(MapPNG, Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
 
     Module1.Commando = Commando
 
@@ -547,11 +547,11 @@ Sub ApriEstrattoSMP()
 
     Form1.Text = Commando
 
-    MapPNG = Replace(UCase(Commando), ".SMP", ".PNG")
+    MapPNG = Path.ChangeExtension(Commando, "PNG")
 
     EliminaEstrattoInDocumenti()
-    FileCopy(Commando, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.SMP")
-    FileCopy(MapPNG, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG")
+    FileCopy(Commando, Path.GetFullPath(CartellaOK_Geo & "\Estratto.SMP"))
+    FileCopy(MapPNG, Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
 
     Module1.Commando = Commando
 
@@ -613,7 +613,7 @@ Sub ApriEstrattoAGG()
 
     AGG = AGG & Commando & vbCrLf
 
-    Commando = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP"
+    Commando = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
     My.Computer.FileSystem.WriteAllText(Commando, AGG, False, System.Text.Encoding.ASCII)
 
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
@@ -622,7 +622,7 @@ Sub ApriEstrattoAGG()
 
         Dim NettoJ As String
 
-        NettoJ = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG"
+        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
         Dim Bitmap1 = New Bitmap(1, 1)
         Form1.PictureBox5.Image = Bitmap1
         Form1.PictureBox5.Image.Save(NettoJ)
@@ -648,12 +648,12 @@ Sub ImportaMappaPNG()
 
     OFileDialog.RestoreDirectory = False
 
-    If OFileDialog.ShowDialog() = DialogResult.OK Then NomeMappaPNG = UCase(OFileDialog.FileName)
+    If OFileDialog.ShowDialog() = DialogResult.OK Then NomeMappaPNG = OFileDialog.FileName
 
     ' Cancelling leaves NomeMappaPNG as Nothing, which compares equal to "".
     If NomeMappaPNG = "" Then Exit Sub
 
-    NomeFileEMP = Replace(UCase(NomeMappaPNG), ".PNG", ".EMP")
+    NomeFileEMP = Path.ChangeExtension(NomeMappaPNG, "EMP")
 
     ' The EMP with the PNG's base name must exist. Its last line (the text ends in CRLF) holds the
     ' framing row, which replaces the last line of the working Estratto.EMP. Without a matching
@@ -663,14 +663,14 @@ Sub ImportaMappaPNG()
         Dim Split As Object = Microsoft.VisualBasic.Split(TempEstratto, vbCrLf)
         Dato = Split(UBound(Split) - 1)
 
-        TempEstratto = My.Computer.FileSystem.ReadAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP")
+        TempEstratto = My.Computer.FileSystem.ReadAllText(Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP"))
         Split = Microsoft.VisualBasic.Split(TempEstratto, vbCrLf)
         Split(UBound(Split) - 1) = Dato
 
         TempEstratto = Microsoft.VisualBasic.Join(Split, vbCrLf)
-        My.Computer.FileSystem.WriteAllText(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP", TempEstratto, False, System.Text.Encoding.ASCII)
-        FileCopy(NomeMappaPNG, My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG")
-        Commando = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP"
+        My.Computer.FileSystem.WriteAllText(Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP"), TempEstratto, False, System.Text.Encoding.ASCII)
+        FileCopy(NomeMappaPNG, Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
+        Commando = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
         ApriEstratto()
         CaricaEstrattoOriginale()
         Zoom_Tutto()
@@ -1500,8 +1500,8 @@ Sub EliminaEstrattoInDocumenti()
     ' Missing or locked files are ignored.
     On Error Resume Next
 
-    If Dir$(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP") <> "" Then Kill(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP")
-    If Dir$(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG") <> "" Then Kill(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG")
+    If Dir$(Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")) <> "" Then Kill(Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP"))
+    If Dir$(Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")) <> "" Then Kill(Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
 
 End Sub
 
@@ -1537,7 +1537,7 @@ Sub CreaEstrattodaEXCEL()
 
     TestoModifica = EstrattoTempEMP
 
-    Estratto = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.EMP"
+    Estratto = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
     EstrattoTempEMP = Estratto
     My.Computer.FileSystem.WriteAllText(Estratto, TestoModifica, False, System.Text.Encoding.ASCII)
 
@@ -1549,7 +1549,7 @@ Sub CreaEstrattodaEXCEL()
 
         Dim NettoJ As String
 
-        NettoJ = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\OK_GEO\Estratto.PNG"
+        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
         Dim Bitmap1 = New Bitmap(1, 1)
         Form1.PictureBox5.Image = Bitmap1
         Form1.PictureBox5.Image.Save(NettoJ)

@@ -36,7 +36,7 @@ Module Module2
             ' Only the first line of each extract is checked, and the first file in list order
             ' that matches wins.
             If InStr(P, PDF_CodiceEstratto) > 0 Then
-                NomeEstratto = UCase(PlanimetriePresenti)
+                NomeEstratto = PlanimetriePresenti
                 Exit For
             End If
         Next
