@@ -1,0 +1,289 @@
+Imports System.Reflection
+
+''' <summary>
+''' I file di Pregeo (J9-J16) aperti dai loro menu, e le regole sotto: estratto diviso e ricomposto,
+''' colonne e separatori dei CSV, la riga di INQUADRAMENTO.
+''' </summary>
+Public Class ProvePregeo
+
+    ' La sezione dell'estratto come sta nel libretto: la riga 0| dell'EMP, punti, contorno,
+    ' inquadramento, poi la proposta che divide la particella 125 con N1-N2.
+    Private Const SEZIONE As String =
+        "6|ESTRATTO DI MAPPA|" & vbCrLf &
+        "0|{0}|PROVA|" & vbCrLf &
+        "8|PF01|1000.000|2000.000|101|" & vbCrLf &
+        "8|P2|1000.000|2040.000|1|" & vbCrLf &
+        "8|P3|1030.000|2040.000|1|" & vbCrLf &
+        "8|P4|1030.000|2000.000|1|" & vbCrLf &
+        "7|5|PF01|P2|P3|P4|PF01|NC|125|125|1200|" & vbCrLf &
+        "6|INQUADRAMENTO|1040.000|1990.000|0.5|0|0|0|" & vbCrLf &
+        "6|ESTRATTO DI MAPPA AGGIORNATO|" & vbCrLf &
+        "8|N1|1000.000|2020.000|1|" & vbCrLf &
+        "8|N2|1030.000|2020.000|1|" & vbCrLf &
+        "7|5|N1|P2|P3|N2|N1|NC|126|126|600|" & vbCrLf
+
+    Private Const LIBRETTO As String =
+        "0|07/05/2024|TECNICO|" & vbCrLf &
+        "1|100|1.500|" & vbCrLf &
+        "2|PF01|1.600|100.000|50.000|" & vbCrLf
+
+    Private Function NuovaCartella() As String
+        Dim C = Path.Combine(Path.GetTempPath(), "okgeo" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(C)
+        Return C
+    End Function
+
+    Private Sub ScriviPNG(Nome As String, Larghezza As Integer)
+        Using B As New Bitmap(Larghezza, 100)
+            B.Save(Nome, Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
+    ''' <summary>Il file come sta davvero sul disco, nella cartella di lavoro $HOME/OK_Geo.</summary>
+    Private Function Lavoro(Nome As String) As String
+        Return Path.Combine(Environment.GetEnvironmentVariable("HOME"), "OK_Geo", Nome)
+    End Function
+
+    ''' <summary>Una mappa PNG georeferenziata (160 px) col suo EMP, che finisce con l'inquadramento.</summary>
+    Private Function MappaGeoreferenziata() As String
+        Dim Nome = Path.Combine(NuovaCartella(), "MAPPA.PNG")
+        ScriviPNG(Nome, 160)
+        File.WriteAllText(Path.ChangeExtension(Nome, "EMP"), "0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "6|INQUADRAMENTO|1100.000|1900.000|0.25|0|0|0|" & vbCrLf)
+        Return Nome
+    End Function
+
+    Private Sub VerificaMappaPosata()
+        Assert.Equal(1, Module1.MancaImmagine)
+        Assert.Equal(160, Module1.BitMap.Width)
+        Assert.Equal(1900.0, Module1.PosBitmapX)
+        Assert.Equal(1100.0, Module1.PosBitmapY)
+        Assert.Equal(0.25, Module1.ScalaImmagine)
+        Assert.EndsWith("6|INQUADRAMENTO|1100.000|1900.000|0.25|0|0|0|" & vbCrLf, File.ReadAllText(Lavoro("Estratto.EMP")))
+        Assert.True(File.Exists(Lavoro("Estratto.PNG")))
+    End Sub
+
+    <Fact>
+    Sub J9_ModulisticaScriveIlLibrettoETrovaLEstrattoPerCodice()
+        Dim Codice = "T" & Guid.NewGuid.ToString("N")
+        Dim Estratti = Path.Combine(Pregeo.DrivePregeoProg, "pregeo", "estratti")
+        Directory.CreateDirectory(Estratti)
+        Dim Emp = Path.Combine(Estratti, Codice & ".EMP")
+        File.WriteAllText(Emp, String.Format(SEZIONE, Codice).Substring(22))
+        ScriviPNG(Path.ChangeExtension(Emp, "PNG"), 120)
+        ' Il testo del PDF: intestazioni della pagina intorno alle righe del libretto.
+        Dim Pdf = Path.Combine(NuovaCartella(), "MODULISTICA.PDF")
+        File.WriteAllText(Pdf, "MODULISTICA PREGEO" & vbCrLf & "Libretto delle misure" & vbCrLf & LIBRETTO &
+                          "Proposta di aggiornamento" & vbCrLf & String.Format(SEZIONE, Codice) & "Pagina 1 di 1" & vbCrLf)
+        Try
+            Esegui(Sub()
+                       Module1.Commando = Pdf
+                       Rispondi(MsgBoxResult.Ok)
+                       Principale.ToolStripMenuItem4.PerformClick()
+                       Dim Dat = Path.ChangeExtension(Pdf, "DAT")
+                       Assert.Equal(LIBRETTO & String.Format(SEZIONE, Codice), File.ReadAllText(Dat))
+                       Assert.Equal(Dat, Principale.Text)
+                       Assert.Equal(Codice, Pregeo.PDF_CodiceEstratto)
+                       Assert.Equal(Emp, Module1.NomeEstratto)
+                       Assert.Equal(1, Module1.MancaImmagine)
+                       Assert.Equal(120, Module1.BitMap.Width)
+                       Assert.Equal(1990.0, Module1.PosBitmapX)
+                       Assert.Equal(4, Module1.NumeroLinee)
+                       Assert.Equal(6, Module1.PuntoNumero)
+                       Assert.Equal(4, Module1.NumeroLineeP)
+                       ' Lo stesso PDF aperto da Apri Estratto, come quando lo si trascina sulla finestra.
+                       Dim Trascinato = Path.ChangeExtension(Pdf, "2.PDF")
+                       File.Copy(Pdf, Trascinato)
+                       Module1.Commando = Trascinato
+                       Rispondi(MsgBoxResult.Ok)
+                       Principale.ToolStripMenuItem2.PerformClick()
+                       Assert.Equal(LIBRETTO & String.Format(SEZIONE, Codice), File.ReadAllText(Path.ChangeExtension(Trascinato, "DAT")))
+                       Assert.Equal(Emp, Module1.NomeEstratto)
+                       Assert.Equal(6, Module1.PuntoNumero)
+                   End Sub)
+        Finally
+            File.Delete(Emp)
+            File.Delete(Path.ChangeExtension(Emp, "PNG"))
+        End Try
+    End Sub
+
+    <Fact>
+    Sub J10_LibrettoDatDisegnaEstrattoEProposta()
+        Dim Dat = Path.Combine(NuovaCartella(), "LIBRETTO.DAT")
+        File.WriteAllText(Dat, LIBRETTO)
+        File.WriteAllText(Path.ChangeExtension(Dat, "EMP"), String.Format(SEZIONE, "T1"))
+        Esegui(Sub()
+                   Module1.Commando = Dat
+                   Principale.ToolStripMenuItem5.PerformClick()
+                   Assert.Equal(Dat, Principale.Text)
+                   Assert.Equal(4, Module1.NumeroLinee)
+                   Assert.Equal(6, Module1.PuntoNumero)
+                   Assert.Equal("N2", Module1.PuntoNome(5))
+                   Assert.Equal(4, Module1.NumeroLineeP)
+                   Module1.PropostaSiNo = -1
+                   Principale.ToolStripButton39.PerformClick()
+                   Assert.Equal(1, Module1.PropostaSiNo)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub J11_XYZConMappaPNGPosataDalSuoInquadramento()
+        Dim Xyz = Path.Combine(NuovaCartella(), "PUNTI.XYZ")
+        File.WriteAllText(Xyz, "PF01,1000.000,2000.000,0" & vbCrLf & "P2,1000.000,2040.000,0" & vbCrLf & "P3,1030.000,2040.000,0" & vbCrLf)
+        Dim Mappa = MappaGeoreferenziata()
+        Esegui(Sub()
+                   Module1.Commando = Xyz
+                   Rispondi(MsgBoxResult.Yes, Mappa)
+                   Principale.ToolStripMenuItem7.PerformClick()
+                   Assert.StartsWith("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|PF01|1000.000|2000.000|101|", File.ReadAllText(Lavoro("Estratto.EMP")))
+                   Assert.Equal(3, Module1.PuntoNumero)
+                   Assert.Equal(2040.0, Module1.PuntoX(1))
+                   Assert.Equal(1030.0, Module1.PuntoY(2))
+                   VerificaMappaPosata()
+               End Sub)
+    End Sub
+
+    ''' <summary>Le due colonne d'ordine (PNEQ, PENQ) con ogni separatore: il punto cade dove
+    ''' deve e l'inquadramento prende il Nord e l'Est della prima riga.</summary>
+    <Fact>
+    Sub J12_CSVNeiDueOrdiniConOgniSeparatore()
+        Dim Cartella = NuovaCartella()
+        For Each Separatore In {",", ";", vbTab, "_", " "}
+            For Each Ordine In {"PNEQ", "PENQ"}
+                Dim Csv = Path.Combine(Cartella, Ordine & Asc(Separatore) & ".CSV")
+                Dim Riga = Function(Nome As String, N As String, E As String) _
+                    Join({Nome, If(Ordine = "PNEQ", N, E), If(Ordine = "PNEQ", E, N), "12.5", "SPIGOLO"}, Separatore) & vbCrLf
+                File.WriteAllText(Csv, Riga("A1", "1000.000", "2000.000") & Riga("A2", "1030.000", "2040.000"))
+                Esegui(Sub()
+                           Module1.Commando = Csv
+                           Rispondi(MsgBoxResult.No)
+                           If Ordine = "PNEQ" Then Principale.PNEQDToolStripMenuItem.PerformClick() Else Principale.PENQDToolStripMenuItem.PerformClick()
+                           Dim Messaggio = Ordine & " " & Asc(Separatore)
+                           Assert.True(2 = Module1.PuntoNumero, Messaggio)
+                           Assert.True("A2" = Module1.PuntoNome(1), Messaggio)
+                           Assert.True(2040.0 = Module1.PuntoX(1) AndAlso 1030.0 = Module1.PuntoY(1), Messaggio)
+                           Assert.True(2040.0 = Punto(1).X1 AndAlso 1030.0 = Punto(1).Y1 AndAlso 12.5 = Punto(1).Z1, Messaggio)
+                           Assert.True("SPIGOLO" = Punto(1).Descrizione, Messaggio)
+                           Assert.True(2000.0 = Module1.PosBitmapX AndAlso 1000.0 = Module1.PosBitmapY, Messaggio)
+                       End Sub)
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Sub J12_CSVConMappaPNGPosataDalSuoInquadramento()
+        Dim Csv = Path.Combine(NuovaCartella(), "PUNTI.TXT")
+        File.WriteAllText(Csv, "A1;1000.000;2000.000" & vbCrLf & "A2;1030.000;2040.000" & vbCrLf)
+        Dim Mappa = MappaGeoreferenziata()
+        Esegui(Sub()
+                   Module1.Commando = Csv
+                   Rispondi(MsgBoxResult.Yes, Mappa)
+                   Principale.PNEQDToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Module1.PuntoNumero)
+                   Assert.Equal(2040.0, Module1.PuntoX(1))
+                   VerificaMappaPosata()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub J13_IncollaDaFoglioDiCalcolo()
+        Esegui(Sub()
+                   Clipboard.SetText("PF01" & vbTab & "1000.000" & vbTab & "2000.000" & vbCrLf & "P2" & vbTab & "1030.000" & vbTab & "2040.000" & vbCrLf)
+                   Rispondi(MsgBoxResult.No)
+                   Principale.ToolStripMenuItem10.PerformClick()
+                   Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|PF01|1000.000|2000.000" & vbCrLf & "8|P2|1030.000|2040.000" & vbCrLf &
+                                "6|INQUADRAMENTO|1000.000|2000.000|1|0|0|0|" & vbCrLf, File.ReadAllText(Lavoro("Estratto.EMP")))
+                   Assert.Equal(2, Module1.PuntoNumero)
+                   Assert.Equal(2040.0, Module1.PuntoX(1))
+                   Assert.Equal(1030.0, Module1.PuntoY(1))
+                   Assert.Equal(1, Module1.BitMap.Width)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub J13_AppuntiSenzaTestoLoDiceENonScriveNulla()
+        Dim Testo As String = Nothing
+        Esegui(Sub()
+                   Clipboard.Clear()
+                   File.Delete(Lavoro("Estratto.EMP"))
+                   Rispondi(New Action(Of Form)(Sub(f)
+                                                    Testo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                                    f.DialogResult = DialogResult.OK
+                                                End Sub))
+                   Principale.ToolStripMenuItem10.PerformClick()
+               End Sub)
+        Assert.Equal("Gli Appunti non contengono testo!", Testo)
+        Assert.False(File.Exists(Lavoro("Estratto.EMP")))
+    End Sub
+
+    ''' <summary>L'AGG: la prima riga diventa l'intestazione, la seconda dà l'inquadramento.</summary>
+    <Fact>
+    Sub J14_AGGSenzaMappaLasciaSoloIPunti()
+        Dim Agg = Path.Combine(NuovaCartella(), "PROVA.AGG")
+        File.WriteAllText(Agg, "0|INTESTAZIONE AGG|" & vbCrLf & "8|PF01|1000.000|2000.000|1|" & vbCrLf & "8|P2|1030.000|2040.000|1|" & vbCrLf)
+        Esegui(Sub()
+                   Module1.Commando = Agg
+                   Rispondi(MsgBoxResult.No)
+                   Principale.ToolStripMenuItem8.PerformClick()
+                   Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|PF01|1000.000|2000.000|1|" & vbCrLf & "8|P2|1030.000|2040.000|1|" & vbCrLf &
+                                "6|INQUADRAMENTO|1000.000|2000.000|1|1|0|0|0|" & vbCrLf, File.ReadAllText(Lavoro("Estratto.EMP")))
+                   Assert.Equal(2, Module1.PuntoNumero)
+                   Assert.Equal(2040.0, Module1.PuntoX(1))
+                   Assert.Equal(1, Module1.BitMap.Width)
+                   Assert.Equal(2000.0, Module1.PosBitmapX)
+               End Sub)
+    End Sub
+
+    ''' <summary>SMP e XMP: il file e il PNG omonimo vanno nella cartella di lavoro, l'estratto si disegna.</summary>
+    Private Sub ApriSMPoXMP(Estensione As String)
+        Dim Nome = Path.ChangeExtension(ScriviEstratto(), Estensione)
+        File.Copy(Path.ChangeExtension(Nome, "EMP"), Nome)
+        Esegui(Sub()
+                   Module1.Commando = Nome
+                   If Estensione = "SMP" Then Principale.ToolStripMenuItem11.PerformClick() Else Principale.ToolStripMenuItem12.PerformClick()
+                   Assert.Equal(File.ReadAllText(Nome), File.ReadAllText(Lavoro("Estratto." & Estensione)))
+                   Assert.True(File.Exists(Lavoro("Estratto.PNG")))
+                   Assert.Equal(8, Module1.PuntoNumero)
+                   Assert.Equal(4, Module1.NumeroLinee)
+                   Assert.Equal(1, Module1.MancaImmagine)
+                   Assert.Equal(120, Module1.BitMap.Width)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub J15_EstrattoSMP()
+        ApriSMPoXMP("SMP")
+    End Sub
+
+    <Fact>
+    Sub J16_EstrattoXMP()
+        ApriSMPoXMP("XMP")
+    End Sub
+
+    ''' <summary>Esplodere e ricomporre tiene ogni riga; i punti e i contorni nuovi (come li aggiunge
+    ''' SalvaModifiche) vanno prima della proposta, che resta intera dopo il suo segnaposto.</summary>
+    <Fact>
+    Sub EsplodiEComponiTengonoOgniRiga()
+        Dim Testo = "0|T1|PROVA|" & vbCrLf & String.Format(SEZIONE, "T1").Replace("6|INQUADRAMENTO|", "6|DISTANZA|PF01|P3|50.000|" & vbCrLf & "6|INQUADRAMENTO|")
+        Esegui(Sub()
+                   LibrettoSplit.Estratto = Testo
+                   EsplodiEstratto()
+                   ComponiEstratto()
+                   Assert.Equal(Testo, LibrettoSplit.Estratto)
+                   EsplodiEstratto()
+                   Assert.Equal(4, Split(LibrettoSplit.Estratto8, vbCrLf).Length - 1)
+                   Assert.Equal("7|5|PF01|P2|P3|P4|PF01|NC|125|125|1200|" & vbCrLf, LibrettoSplit.Estratto7)
+                   Assert.Equal("6|INQUADRAMENTO|1040.000|1990.000|0.5|0|0|0|" & vbCrLf, LibrettoSplit.EstrattoINQUADRAMENTO)
+                   LibrettoSplit.Estratto8 &= "8|N9|1010.000|2010.000|" & vbCrLf
+                   LibrettoSplit.Estratto7 &= "7|0|N9|P2|NC|" & vbCrLf
+                   ComponiEstratto()
+                   Dim Parti = Split(LibrettoSplit.Estratto, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+                   Assert.Equal(2, Parti.Length)
+                   Assert.Contains("8|N9|1010.000|2010.000|" & vbCrLf, Parti(0))
+                   Assert.Contains("7|0|N9|P2|NC|" & vbCrLf, Parti(0))
+                   Assert.EndsWith("6|INQUADRAMENTO|1040.000|1990.000|0.5|0|0|0|" & vbCrLf, Parti(0))
+                   Assert.Equal(Split(Testo, "6|ESTRATTO DI MAPPA AGGIORNATO|")(1), Parti(1))
+                   Assert.Equal(Split(Testo, vbCrLf).Length + 2, Split(LibrettoSplit.Estratto, vbCrLf).Length)
+               End Sub)
+    End Sub
+
+End Class
