@@ -1,3 +1,10 @@
+' Decodifica della mappa raster. Cornice (cartiglio) e reticolo si trovano davvero dai pixel: le
+' righe e le colonne con più di metà dei pixel scuri sono linee lunghe, le esterne fanno la
+' cornice, le interne il reticolo. Leggere le coordinate e la scala stampate sulla mappa vorrebbe
+' un OCR, che qui non c'è: stand-in, nessuna parola letta (ParolaNord/ParolaEst vuote); la scala
+' viene dal passo del reticolo, le cui linee distano 100 m come le disegna Mostra Struttura
+' (senza reticolo resta quella di prima, 1 se non ce n'era); Nord ed Est battuti poi valgono per
+' l'angolo in alto a sinistra della cornice (ParametroNord/ParametroEst, 0 senza cornice).
 Module DecodificaMappa
 
     Public PNG(1000) As A_PNG
@@ -16,6 +23,87 @@ Module DecodificaMappa
     End Structure
 
     Public Sub ScalaAutomatica(Immagine As Bitmap)
+        Dim W As Integer = Immagine.Width
+        Dim H As Integer = Immagine.Height
+        Dim Pixel(W * H - 1) As Integer
+        Dim Righe(H - 1) As Integer
+        Dim Colonne(W - 1) As Integer
+        Dim Dati As Imaging.BitmapData = Immagine.LockBits(New Rectangle(0, 0, W, H), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+        Runtime.InteropServices.Marshal.Copy(Dati.Scan0, Pixel, 0, W * H)
+        Immagine.UnlockBits(Dati)
+
+        ' Scuro: pieno e con la somma di rosso, verde e blu sotto la metà.
+        For Y = 0 To H - 1
+            For X = 0 To W - 1
+                Dim C As Color = Color.FromArgb(Pixel(Y * W + X))
+                If C.A > 127 And CInt(C.R) + C.G + C.B < 384 Then
+                    Righe(Y) += 1
+                    Colonne(X) += 1
+                End If
+            Next
+        Next
+        Dim LineeX As List(Of Integer) = LineeLunghe(Colonne, H)
+        Dim LineeY As List(Of Integer) = LineeLunghe(Righe, W)
+
+        Dim Scala As Double = DecoMappa.ScalaMappa
+        DecoMappa = New A_DecoMappa
+        With DecoMappa
+            .Immagine = Immagine
+            .ParolaNord = ""
+            .ParolaEst = ""
+            If LineeX.Count < 2 Or LineeY.Count < 2 Then
+                CorniceX1 = 999
+                CorniceY1 = 999
+                CorniceX2 = 999
+                CorniceY2 = 999
+            Else
+                .X1 = LineeX(0)
+                .X4 = LineeX(LineeX.Count - 1)
+                .NuparX = LineeX.Count - 2
+                If .NuparX > 0 Then .X2 = LineeX(1) : .X3 = LineeX(.NuparX)
+                If .NuparX > 1 Then .XXX = (.X3 - .X2) / (.NuparX - 1)
+                .Y1 = LineeY(0)
+                .Y4 = LineeY(LineeY.Count - 1)
+                .NuparY = LineeY.Count - 2
+                If .NuparY > 0 Then .Y2 = LineeY(1) : .Y3 = LineeY(.NuparY)
+                If .NuparY > 1 Then .YYY = (.Y3 - .Y2) / (.NuparY - 1)
+                ' Margini: dal bordo dell'immagine alla linea della cornice.
+                CorniceX1 = .X1
+                CorniceY1 = .Y1
+                CorniceX2 = W - 1 - .X4
+                CorniceY2 = H - 1 - .Y4
+                .CorX1 = CorniceX1
+                .CorX2 = CorniceX2
+                .CorY1 = CorniceY1
+                .CorY2 = CorniceY2
+                .ParametroEst = .X1
+                .ParametroNord = .Y1
+            End If
+
+            If .XXX > 0 Then
+                Scala = 100 / .XXX
+            ElseIf .YYY > 0 Then
+                Scala = 100 / .YYY
+            ElseIf Scala = 0 Then
+                Scala = 1
+            End If
+            .ScalaMappa = Scala
+            ' Dove va l'angolo in alto a sinistra del raster, come lo mette Applica Georeferenziazione.
+            .IEST = Val(.ParolaEst) - .ParametroEst * .ScalaMappa
+            .INORD = Val(.ParolaNord) + .ParametroNord * .ScalaMappa
+        End With
     End Sub
+
+    ''' <summary>
+    ''' Le posizioni delle linee lunghe: i conteggi sopra metà Lunghezza, la prima di ogni gruppo di
+    ''' posizioni vicine (una linea spessa conta una volta).
+    ''' </summary>
+    Private Function LineeLunghe(Conteggi() As Integer, Lunghezza As Integer) As List(Of Integer)
+        Dim Linee As New List(Of Integer)
+        For I = 0 To UBound(Conteggi)
+            If Conteggi(I) > Lunghezza / 2 And (I = 0 OrElse Conteggi(I - 1) <= Lunghezza / 2) Then Linee.Add(I)
+        Next
+        Return Linee
+    End Function
 
 End Module

@@ -1,3 +1,19 @@
 Public Class Form6
 
+    Private Sub Form6_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        TopMost = True
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' Il punto indicato sul PNG (ClickRaster) va in Est/Nord battuti: il PNG si sposta con lui.
+        PosBitmapX = PosBitmapX + Val(TextBox1.Text) - PrimoPuntoX
+        PosBitmapY = PosBitmapY + Val(TextBox2.Text) - PrimoPuntoY
+        TempNuovoInquadramento = "6|INQUADRAMENTO|" & Replace(Trim(Format(PosBitmapY, "#########0.000########")), ",", ".") & "|" & Replace(Trim(Format(PosBitmapX, "#########0.000########")), ",", ".") & "|" & Replace(ScalaImmagine.ToString, ",", ".") & "|0|0|0|" & vbCrLf
+        Ridisegna2()
+    End Sub
+
+    Private Sub Form6_Closed(sender As Object, e As EventArgs) Handles MyBase.Closed
+        InterrompiComando()
+    End Sub
+
 End Class

@@ -1,3 +1,17 @@
 Public Class Form7
 
+    Private Sub Form7_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        TopMost = True
+        TextBox1.Text = Replace(PosBitmapX.ToString, ",", ".")
+        TextBox2.Text = Replace(PosBitmapY.ToString, ",", ".")
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' L'angolo in alto a sinistra del PNG dell'estratto, battuto a mano.
+        PosBitmapX = Val(TextBox1.Text)
+        PosBitmapY = Val(TextBox2.Text)
+        TempNuovoInquadramento = "6|INQUADRAMENTO|" & Replace(Trim(Format(PosBitmapY, "#########0.000########")), ",", ".") & "|" & Replace(Trim(Format(PosBitmapX, "#########0.000########")), ",", ".") & "|" & Replace(ScalaImmagine.ToString, ",", ".") & "|0|0|0|" & vbCrLf
+        Ridisegna2()
+    End Sub
+
 End Class

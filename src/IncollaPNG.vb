@@ -18,8 +18,8 @@ Public Class IncollaPNG
         If Not Clipboard.ContainsImage() Then Exit Sub
         'incollo immagine entro cartella temp
 
-        FileRemoto = CartellaOK_Geo & "\temp\pippo.PNG"
-        FileLocale = CartellaOK_Geo & "\temp\" & ArchivioEntita.RasterTot.ToString & ".PNG"
+        FileRemoto = IO.Path.GetFullPath(CartellaOK_Geo & "\TEMP\pippo.PNG")
+        FileLocale = IO.Path.GetFullPath(CartellaOK_Geo & "\TEMP\" & ArchivioEntita.RasterTot.ToString & ".PNG")
         Clipboard.GetImage.Save(FileRemoto)
         'rendo trasparente
         MakeTrasparent()   'uso File Remoto

@@ -181,7 +181,7 @@ Module Module2
         ' Rotate270 turns the image 90 degrees counter-clockwise in memory.
         PNG(Selezionato).PNGImmagine.RotateFlip(RotateFlipType.Rotate270FlipNone)
         Clipboard.SetImage(PNG(Selezionato).PNGImmagine)
-        FileRemoto = CartellaOK_Geo & "\temp\PlaTemp.png"
+        FileRemoto = IO.Path.GetFullPath(CartellaOK_Geo & "\TEMP\PlaTemp.png")
         Clipboard.GetImage.Save(FileRemoto)
         Clipboard.Clear()
         FileLocale = PNG(Selezionato).PNGNome
