@@ -1572,7 +1572,9 @@ Sub Rigenerazione()
 
     ' Points and outlines are appended to the drawing arrays Punto and Linea, each with its own
     ' code. Dashed and proposal lines are not copied, and measured and schema lines are copied
-    ' only when MisurateSiNo = 1.
+    ' only when MisurateSiNo = 1. Punto grows first, as in AggiungiPunto: ApriEstrattoCSV may have
+    ' sized it to its own points.
+    If PuntoTot + PuntoNumero > UBound(Punto) Then ReDim Preserve Punto(PuntoTot + PuntoNumero + 10)
     For Blocchetto = 0 To PuntoNumero - 1
 
         Punto(PuntoTot).Nome = PuntoNome(Blocchetto)
