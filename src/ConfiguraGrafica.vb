@@ -151,10 +151,10 @@ Module ConfiguraGrafica
                     My.Computer.FileSystem.WriteAllText(NomeFile, .Estratto, False, System.Text.Encoding.ASCII)
                     Dim NomeRaster As String
                     NomeRaster = Form1.Text
-                    ' This Replace is case sensitive and matches only ".EMP" in capitals. The
-                    ' target name is uppercased first, so its extension always matches.
-                    NomeRaster = Replace(NomeRaster, ".EMP", ".PNG")
-                    NomeFile = Replace(UCase(NomeFile), ".EMP", ".PNG")
+                    ' The names keep their case (file names are case sensitive here): only the
+                    ' extension becomes PNG.
+                    NomeRaster = IO.Path.ChangeExtension(NomeRaster, "PNG")
+                    NomeFile = IO.Path.ChangeExtension(NomeFile, "PNG")
                     FileCopy(NomeRaster, NomeFile)
                     TempNuoviPunti = ""
                     TempNuoviContorni = ""

@@ -262,8 +262,7 @@ Partial Public Class Form1
         OpenFileDialog1.Title = "Indica il File da Caricare"
         OpenFileDialog1.Filter = "TeamGeo file (*.TEAMGEO.TMG)|*.TEAMGEO.TMG"
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            ' The file name is upper-cased before it is read.
-            NomeDelFile = UCase(OpenFileDialog1.FileName)
+            NomeDelFile = OpenFileDialog1.FileName
         Else
             Exit Sub
         End If

@@ -7,9 +7,13 @@ Partial Public Class Form1
         ToolStrip5.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
         ToolStripContainer1.TopToolStripPanel.AutoSize = False
         CreaCartellaOK_Geo()
-        ' Un file sulla riga di comando si apre come da Apri Estratto, senza finestra di dialogo.
+    End Sub
+
+    Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ' Un file sulla riga di comando si apre come da Apri Estratto, senza finestra di dialogo,
+        ' quando la vista ha le sue misure (sotto Mono nel Load è ancora larga 0 e Zoom Tutto darebbe NaN).
         If My.Application.CommandLineArgs.Count > 0 Then
-            Commando = UCase(My.Application.CommandLineArgs(0))
+            Commando = My.Application.CommandLineArgs(0)
             ToolStripMenuItem2_Click(sender, e)
         End If
     End Sub
@@ -129,7 +133,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
-        Commando = UCase(e.Data.GetData(DataFormats.FileDrop)(0))
+        Commando = e.Data.GetData(DataFormats.FileDrop)(0)
         ToolStripMenuItem2_Click(sender, e)
     End Sub
 

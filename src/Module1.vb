@@ -128,7 +128,7 @@ Sub ApriEstratto()
         ApriFileDialog.Filter = "EMP files (*.EMP)|*.EMP|JPG Impianto (*.JPG)|*.JPG|TIF Impianto (*.TIF)|*.TIF|PNG Mappa Raster (*.PNG)|*.PNG|All files (*.*)|*.*"
         ApriFileDialog.FilterIndex = TipoFileDaCercare
         If ApriFileDialog.ShowDialog() = DialogResult.OK Then
-            Estratto = UCase(ApriFileDialog.FileName)
+            Estratto = ApriFileDialog.FileName
             NomeEstratto = Estratto
         End If
     End If
@@ -222,7 +222,7 @@ Sub ApriEstrattoDat()
         OFileDialog.FilterIndex = 1
         OFileDialog.RestoreDirectory = False
         If OFileDialog.ShowDialog() = DialogResult.OK Then
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
         End If
     End If
 
@@ -268,7 +268,7 @@ Sub ApriEstrattoXYZ()
         OFileDialog.RestoreDirectory = False
 
         If OFileDialog.ShowDialog() = DialogResult.OK Then
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
         End If
     End If
 
@@ -364,7 +364,7 @@ Sub ApriEstrattoCSV()
         OFileDialog.RestoreDirectory = False
 
         If OFileDialog.ShowDialog() = DialogResult.OK Then
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
         End If
     End If
 
@@ -498,7 +498,7 @@ Sub ApriEstrattoXMP()
         OFileDialog.RestoreDirectory = False
 
         If OFileDialog.ShowDialog() = DialogResult.OK Then
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
         End If
     End If
     If Commando = "" Then Exit Sub
@@ -538,7 +538,7 @@ Sub ApriEstrattoSMP()
         OFileDialog.RestoreDirectory = False
 
         If OFileDialog.ShowDialog() = DialogResult.OK Then
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
         End If
     End If
 
@@ -583,7 +583,7 @@ Sub ApriEstrattoAGG()
 
         If OFileDialog.ShowDialog() = DialogResult.OK Then
 
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
 
         End If
     End If
@@ -695,7 +695,7 @@ Sub ApriModulistica()
         OFileDialog.RestoreDirectory = False
 
         If OFileDialog.ShowDialog() = DialogResult.OK Then
-            Commando = UCase(OFileDialog.FileName)
+            Commando = OFileDialog.FileName
         End If
 
     End If

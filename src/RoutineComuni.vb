@@ -14,10 +14,11 @@ Module RoutineComuni
 
     ''' <summary>
     ''' FileRemoto salvato come PNG in FileLocale, col bianco trasparente. Il file nuovo si scrive
-    ''' attraverso IO, che sotto Mono trova la cartella anche con le barre di Windows.
+    ''' attraverso IO, che sotto Mono trova la cartella anche con le barre di Windows; per leggere,
+    ''' GetFullPath le converte (GDI+ non lo fa).
     ''' </summary>
     Public Sub MakeTrasparent()
-        Dim Immagine As New Bitmap(FileRemoto)
+        Dim Immagine As New Bitmap(IO.Path.GetFullPath(FileRemoto))
         Immagine.MakeTransparent(Color.White)
         Dim Uscita As IO.FileStream = IO.File.Create(FileLocale)
         Immagine.Save(Uscita, Imaging.ImageFormat.Png)

@@ -14,7 +14,7 @@ Public Class ProveComandi
         Module1.Commando = Nome
         Principale.ToolStripMenuItem2.PerformClick()
         InterrompiComando()
-        TempNuoviPunti = "" : TempNuoviContorni = ""
+        TempNuoviPunti = "" : TempNuoviContorni = "" : TempNuovoInquadramento = "" : TempEstrattoScala = ""
         Intorno = 4
         Scala = 1 : CentroX = 1900 : CentroY = 1100
         Return Nome
