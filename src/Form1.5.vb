@@ -20,6 +20,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         ApriEstratto()
+        If ContinuaSiNo = -1 Then Exit Sub
         CaricaEstrattoOriginale()
         Zoom_Tutto()
         PrimoStatoAnnulla()
@@ -134,7 +135,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox1_Resize(sender As Object, e As EventArgs) Handles PictureBox1.Resize
-        Ridisegna2()
+        ' Prima del primo disegno non c'è niente da ridisegnare; i ridimensionamenti dentro
+        ' InitializeComponent arrivano quando Form1 non esiste ancora.
+        If PictureBox1.Image IsNot Nothing Then Ridisegna2()
     End Sub
 
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown

@@ -110,13 +110,8 @@ Module Module1
 
 Sub ApriEstratto()
 
-    AzzeraVariabili()
-
-    Scala = 1
-
     Dim Estratto As String
     Estratto = Commando
-    NomeEstratto = Commando
     ' Commando is consumed. Clearing it means the next call shows a dialog unless a caller sets it
     ' again.
     Commando = ""
@@ -129,45 +124,56 @@ Sub ApriEstratto()
         ApriFileDialog.FilterIndex = TipoFileDaCercare
         If ApriFileDialog.ShowDialog() = DialogResult.OK Then
             Estratto = UCase(ApriFileDialog.FileName)
-            NomeEstratto = Estratto
         End If
     End If
 
+    ' A cancelled dialog leaves the name empty and the open extract as it was; ContinuaSiNo = -1
+    ' tells the caller.
+    ContinuaSiNo = -1
+    If Estratto = "" Then Exit Sub
+    ContinuaSiNo = 1
+
+    AzzeraVariabili()
+
+    Scala = 1
+
     Dim NomeEstrattoTemp As String
     ' GetExtension keeps the dot and Mid$ drops it, so "a.emp" gives "EMP".
-    Dim Estensione = UCase(Mid$(System.IO.Path.GetExtension(NomeEstratto), 2))
+    Dim Estensione = UCase(Mid$(System.IO.Path.GetExtension(Estratto), 2))
 
     If Estensione = "JPG" Then
         NomeEstrattoTemp = Estratto
-        Estratto = CartellaOK_Geo & "\temp\EX_JPG.PNG"
+        Estratto = Path.GetFullPath(CartellaOK_Geo & "\TEMP\EX_JPG.PNG")
 
-        If File.Exists(CartellaOK_Geo & "\temp\EX_JPG.PNG") Then
+        If File.Exists(CartellaOK_Geo & "\TEMP\EX_JPG.PNG") Then
             ' The current image is released first, because GDI+ keeps a file locked while a Bitmap
             ' loaded from it exists.
             If BitMap Is Nothing Then
             Else
                 BitMap.Dispose()
             End If
-            Kill(CartellaOK_Geo & "\temp\EX_JPG.PNG")
+            Kill(CartellaOK_Geo & "\TEMP\EX_JPG.PNG")
         End If
         FileCopy(NomeEstrattoTemp, Estratto)
     End If
 
     If Estensione = "TIF" Then
         NomeEstrattoTemp = Estratto
-        Estratto = CartellaOK_Geo & "\temp\EX_TIF.PNG"
-        If System.IO.File.Exists(CartellaOK_Geo & "\temp\EX_TIF.PNG") Then
+        Estratto = Path.GetFullPath(CartellaOK_Geo & "\TEMP\EX_TIF.PNG")
+        If System.IO.File.Exists(CartellaOK_Geo & "\TEMP\EX_TIF.PNG") Then
             If BitMap Is Nothing Then
             Else
                 BitMap.Dispose()
             End If
-            Kill(CartellaOK_Geo & "\temp\EX_TIF.PNG")
+            Kill(CartellaOK_Geo & "\TEMP\EX_TIF.PNG")
         End If
         FileCopy(NomeEstrattoTemp, Estratto)
     End If
 
-    ' A cancelled dialog leaves the name empty.
-    If Estratto = "" Then Exit Sub
+    ' An impianto is opened as its PNG copy in TEMP: the image and the title (where SalvaModifiche
+    ' looks for EX_JPG/EX_TIF) are that copy. Its name goes through GetFullPath because GDI+
+    ' opens the file itself and, under Mono, reads a backslash as part of the name.
+    NomeEstratto = Estratto
 
     Form1.Text = NomeEstratto
     ' PDF forms are read as text and exploded, and no EMP or PNG is loaded for them.

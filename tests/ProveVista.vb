@@ -1,0 +1,347 @@
+Imports System.Reflection
+
+''' <summary>
+''' La vista (Ridisegna2) e i lavori J1-J8. Il riquadro è fissato a 400 x 300 px: Zoom Tutto porta
+''' l'estratto di prova (PNG da X 1990..2050, Y 990..1040, più l'unità che CalcolaLimitiDisegno
+''' aggiunge in alto) a Scala 100/17 con CentroX 1986 e CentroY 1041, cioè X schermo =
+''' (X - 1986) * 100 / 17 e Y schermo = (1041 - Y) * 100 / 17.
+''' </summary>
+Public Class ProveVista
+
+    Private Const PROPOSTA As String = "6|ESTRATTO DI MAPPA AGGIORNATO|" & vbCrLf &
+        "8|N1|1015.000|2000.000|1|" & vbCrLf & "8|N2|1015.000|2040.000|1|" & vbCrLf & "7|2|N1|N2|NC|126|126|600|" & vbCrLf
+
+    Private Function Apri(Optional Testo As String = EMP_PROVA) As String
+        PuntoTot = 0 : LineaTot = 0 : RasterTot = 0 : RasterSelezionato = -1 : NumeroAnteprimaContorno = 0
+        Pregeo.ListaGaussx.Clear() : Pregeo.ListaGaussy.Clear()
+        AntiAliasing = -1 : MappaSino = 1 : EstrattoSiNo = 1 : MisurateSiNo = 1 : PropostaSiNo = -1
+        MostraNomeProposta = 0 : ContornoMappa = 1 : IngombroDisegno = 1 : Configura.PuntiSiNo = 0
+        ' Sotto Mono il pannello di destra lascia al riquadro larghezza 0: qui ha una misura fissa.
+        Principale.PictureBox1.Dock = DockStyle.None
+        Principale.PictureBox1.Size = New Size(400, 300)
+        Dim Nome = ScriviEstratto(Testo)
+        Module1.Commando = Nome
+        Principale.ToolStripMenuItem2.PerformClick()
+        Return Nome
+    End Function
+
+    ''' <summary>
+    ''' Il programma porta in maiuscolo i nomi che arrivano da una finestra o da un trascinamento, e
+    ''' su Linux li ritrova solo se il percorso è tutto maiuscolo: per questi l'estratto di prova va
+    ''' in /OKGEO_VISTA, che la prova poi cancella.
+    ''' </summary>
+    Private Function InMaiuscolo(Optional Testo As String = EMP_PROVA) As String
+        Dim Cartella = "/OKGEO_VISTA/" & UCase(Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Cartella)
+        Dim Nome = ScriviEstratto(Testo)
+        For Each F In {"ESTRATTO.EMP", "ESTRATTO.PNG"}
+            File.Copy(Path.Combine(Path.GetDirectoryName(Nome), F), Path.Combine(Cartella, F))
+        Next
+        Return Path.Combine(Cartella, "ESTRATTO.EMP")
+    End Function
+
+    ''' <summary>Vero se nel quadrato di lato 2 R + 1 attorno a (X, Y) c'è un pixel esattamente del colore C.</summary>
+    Private Function Vicino(X As Integer, Y As Integer, C As Color, Optional R As Integer = 2) As Boolean
+        Dim B = CType(Principale.PictureBox1.Image, Bitmap)
+        For I = X - R To X + R
+            For J = Y - R To Y + R
+                If B.GetPixel(I, J).ToArgb = C.ToArgb Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    Private Function Impronta() As String
+        Using M As New MemoryStream
+            Principale.PictureBox1.Image.Save(M, Imaging.ImageFormat.Png)
+            Return Convert.ToBase64String(M.ToArray)
+        End Using
+    End Function
+
+    Private Sub Evento(C As Control, Nome As String, Argomenti As EventArgs)
+        GetType(Control).GetMethod(Nome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {Argomenti})
+    End Sub
+
+    <Fact>
+    Sub ApriEstrattoMostraRasterParticelleFabbricatiMisurateENomi()
+        Esegui(Sub()
+                   Apri()
+                   Dim Nome = InMaiuscolo()
+                   Rispondi(Nome)
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Directory.Delete("/OKGEO_VISTA", True)
+                   Assert.Equal(Nome, Principale.Text)
+                   Assert.Equal(New Size(400, 300), Principale.PictureBox1.Image.Size)
+                   Assert.True(Vicino(200, 241, Color.Green))          ' lato PF01-P2
+                   Assert.True(Vicino(170, 182, Color.Magenta))        ' lato F1-F2 del fabbricato
+                   Assert.True(Vicino(120, 213, Color.DarkBlue))       ' misurata PF01-P3
+                   Assert.True(Vicino(200, 150, Color.Red, 8))         ' nome "125"
+                   Assert.True(CType(Principale.PictureBox1.Image, Bitmap).GetPixel(54, 100).R < 64)  ' riquadro nero del PNG
+                   ' La finestra annullata lascia l'estratto e la vista come erano.
+                   Dim Prima = Impronta()
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Assert.Equal(Nome, Principale.Text)
+                   Assert.Equal(4, NumeroLinee)
+                   Assert.Equal(Prima, Impronta())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ApriImpiantoJPGEPNGDaSoloMostranoLImmagine()
+        Esegui(Sub()
+                   Apri()
+                   Dim Cartella = Path.GetDirectoryName(ScriviEstratto())
+                   Dim Jpg = Path.Combine(Cartella, "IMPIANTO.JPG")
+                   Using B As New Bitmap(Path.Combine(Cartella, "ESTRATTO.PNG"))
+                       B.Save(Jpg, Imaging.ImageFormat.Jpeg)
+                   End Using
+                   File.Delete(Path.Combine(Cartella, "ESTRATTO.EMP"))
+                   For Each Nome In {Jpg, Path.Combine(Cartella, "ESTRATTO.PNG")}
+                       Module1.Commando = Nome
+                       Principale.ToolStripMenuItem2.PerformClick()
+                       Assert.Equal(1, MancaImmagine)
+                       Assert.Equal(0, NumeroLinee)
+                       ' Il riquadro nero del PNG (10 px dentro il bordo) è nella vista adattata.
+                       Dim Scuri = 0
+                       Dim B = CType(Principale.PictureBox1.Image, Bitmap)
+                       For X = 0 To 399
+                           If B.GetPixel(X, 150).R < 64 And B.GetPixel(X, 150).A = 255 Then Scuri += 1
+                       Next
+                       Assert.InRange(Scuri, 2, 40)
+                   Next
+                   Assert.Equal(Path.Combine(Cartella, "ESTRATTO.PNG"), Principale.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub TrascinareUnFileSullaFinestraLoApre()
+        Esegui(Sub()
+                   Apri()
+                   Dim Nome = InMaiuscolo(EMP_PROVA & PROPOSTA)
+                   Dim Dati As New DataObject(DataFormats.FileDrop, New String() {Nome})
+                   Evento(Principale, "OnDragDrop", New DragEventArgs(Dati, 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy))
+                   Directory.Delete("/OKGEO_VISTA", True)
+                   Assert.Equal(Nome, Principale.Text)
+                   Assert.Equal(1, NumeroLineeP)
+                   Assert.True(Vicino(200, 241, Color.Green))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ApriLavoroTeamGeoDisegnaPuntiELineeNonCongelati()
+        Esegui(Sub()
+                   Apri()
+                   Dim Nome = Path.Combine(Path.GetDirectoryName(InMaiuscolo()), "LAVORO.TEAMGEO.TMG")
+                   File.WriteAllText(Nome, "P|T1|1000.000|2000.000|0|Vertice|" & vbCrLf & "P|T2|1030.000|2040.000|0|Vertice|" & vbCrLf &
+                                     "P|T3|1020.000|2010.000|0|Picchetto|" & vbCrLf & "L|1000.000|2000.000|0|1030.000|2040.000|0|MURO|" & vbCrLf)
+                   Rispondi(Nome)
+                   Principale.ToolStripMenuItem22.PerformClick()
+                   Directory.Delete("/OKGEO_VISTA", True)
+                   Assert.Equal(3, PuntoTot)
+                   Assert.Equal(1, LineaTot)
+                   ' Zoom Tutto sui due vertici: Scala 10, (2000, 1030) in alto a sinistra.
+                   Assert.True(Vicino(200, 150, Color.Black))          ' la linea
+                   Assert.True(Vicino(100, 100, Color.Black))          ' la croce di T3
+                   Linea(0).Congela = -1
+                   Punto(2).Congela = -1
+                   Ridisegna2()
+                   Assert.False(Vicino(200, 150, Color.Black))
+                   Assert.False(Vicino(100, 100, Color.Black))
+                   PuntoTot = 0 : LineaTot = 0
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ZoomSpostamentiETuttoDaMenuEPulsanti()
+        Esegui(Sub()
+                   Apri()
+                   ' Lo Zoom tiene fermo il punto al centro; ogni passo vale 1/FattoreDiZoom.
+                   Dim S = Scala, MX = CentroX + 200 / Scala, MY = CentroY - 150 / Scala
+                   Principale.ToolStripButton1.PerformClick()
+                   Principale.ZoomToolStripMenuItem1.PerformClick()
+                   Assert.Equal(S * (1 + 1 / FattoreDiZoom) ^ 2, Scala, 6)
+                   Principale.ToolStripButton2.PerformClick()
+                   Principale.ZoomToolStripMenuItem2.PerformClick()
+                   Assert.Equal(MX, CentroX + 200 / Scala, 6)
+                   Assert.Equal(MY, CentroY - 150 / Scala, 6)
+                   Dim X = CentroX, Y = CentroY
+                   Principale.ToolStripButton4.PerformClick()
+                   Principale.ToolStripButton6.PerformClick()
+                   Assert.Equal(X + 400 / Scala / FattoreDiZoom, CentroX, 6)
+                   Assert.Equal(Y - 300 / Scala / FattoreDiZoom, CentroY, 6)
+                   Principale.ToolStripButton5.PerformClick()
+                   Principale.ToolStripButton7.PerformClick()
+                   Assert.Equal(X, CentroX, 6)
+                   Assert.Equal(Y, CentroY, 6)
+                   ' Raster porta il PNG (60 x 50) a riempire il riquadro, Tutto riporta l'ingombro.
+                   Principale.RasterToolStripMenuItem.PerformClick()
+                   Assert.Equal(6, Scala, 6)
+                   Principale.ToolStripButton3.PerformClick()
+                   Assert.Equal(100 / 17, Scala, 6)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ZoomTuttoCentraLIngombroERiempieUnLato()
+        Esegui(Sub()
+                   Apri(EMP_PROVA & PROPOSTA)
+                   Principale.ToolStripButton1.PerformClick()
+                   Principale.ToolStripButton4.PerformClick()
+                   Principale.TuttoToolStripMenuItem.PerformClick()
+                   Dim Sinistra = (Limitex1 - CentroX) * Scala, Destra = 400 - (Limitex2 - CentroX) * Scala
+                   Dim Sopra = (CentroY - LimiteY2) * Scala, Sotto = 300 - (CentroY - LimiteY1) * Scala
+                   Assert.Equal(Sinistra, Destra, 6)
+                   Assert.Equal(Sopra, Sotto, 6)
+                   Assert.Equal(0, Math.Min(Sinistra, Sopra), 6)
+                   ' L'ingombro (rosso, sotto a tutto) e il contorno del PNG (arancio) si vedono sul bordo.
+                   Assert.True(Vicino(23, 100, Color.Red))
+                   Assert.True(Vicino(24, 100, Color.Orange))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub RotellaTrascinamentoBarraDiStatoETastiera()
+        Esegui(Sub()
+                   Apri()
+                   ' La rotella ingrandisce attorno al cursore.
+                   Dim X = CentroX + 100 / Scala, Y = CentroY - 50 / Scala, S = Scala
+                   Evento(Principale.PictureBox1, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 50, 120))
+                   Assert.True(Scala > S)
+                   Assert.Equal(X, CentroX + 100 / Scala, 6)
+                   Assert.Equal(Y, CentroY - 50 / Scala, 6)
+                   ' Il tasto destro trascina la vista: il punto preso resta sotto il cursore.
+                   Evento(Principale.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 100, 50, 0))
+                   Evento(Principale.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Right, 0, 130, 80, 0))
+                   Assert.Equal(X, CentroX + 130 / Scala, 6)
+                   Assert.Equal(Y, CentroY - 80 / Scala, 6)
+                   Evento(Principale.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 130, 80, 0))
+                   Assert.Equal("E " & Replace(Format(X, "0.000"), ",", "."), Principale.ToolStripStatusLabel1.Text)
+                   Assert.Equal("N " & Replace(Format(Y, "0.000"), ",", "."), Principale.ToolStripStatusLabel2.Text)
+                   ' Tastierino: 8 su come la freccia, 5 Zoom Tutto, 0 sul PNG; E spegne l'estratto.
+                   Dim Cy = CentroY
+                   Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.NumPad8))
+                   Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.Down))
+                   Assert.Equal(Cy, CentroY, 6)
+                   Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.NumPad5))
+                   Assert.Equal(100 / 17, Scala, 6)
+                   Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.NumPad0))
+                   Assert.Equal(6, Scala, 6)
+                   Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.NumPad5))
+                   Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.E))
+                   Assert.False(Vicino(200, 241, Color.Green))
+                   ' Il ridimensionamento ridisegna alla nuova misura.
+                   Principale.PictureBox1.Size = New Size(300, 200)
+                   Assert.Equal(New Size(300, 200), Principale.PictureBox1.Image.Size)
+               End Sub)
+    End Sub
+
+    ''' <summary>Il pulsante B cambia il pixel (X, Y) di colore C: C c'era (Prima) e sparisce, o viceversa; un secondo clic lo rimette.</summary>
+    Private Sub Cambia(B As ToolStripButton, X As Integer, Y As Integer, C As Color, Prima As Boolean, Optional R As Integer = 2)
+        Assert.Equal(Prima, Vicino(X, Y, C, R))
+        B.PerformClick()
+        Assert.Equal(Not Prima, Vicino(X, Y, C, R))
+        B.PerformClick()
+        Assert.Equal(Prima, Vicino(X, Y, C, R))
+    End Sub
+
+    <Fact>
+    Sub OgniPulsanteSNAccendeOSpegneLaSuaParte()
+        Esegui(Sub()
+                   Apri(EMP_PROVA & PROPOSTA)
+                   Configura.PuntiSiNo = 1
+                   Ridisegna2()
+                   With Principale
+                       Cambia(.ToolStripButton35, 82, 244, Color.Black, True)       ' croce del punto PF01
+                       Cambia(.ToolStripButton37, 200, 241, Color.Green, True)      ' particelle
+                       Cambia(.ToolStripButton37, 200, 150, Color.Red, True, 8)     ' nomi delle particelle
+                       Cambia(.ToolStripButton38, 120, 213, Color.DarkBlue, True)   ' misurate
+                       Cambia(.ToolStripButton39, 260, 153, Color.DarkTurquoise, False)  ' proposta
+                       Cambia(.ToolStripButton40, 50, 153, Color.Magenta, False)    ' aree della proposta
+                       Cambia(.ToolStripButton42, 24, 100, Color.Orange, True)      ' contorno del PNG
+                       Cambia(.ToolStripButton22, 23, 100, Color.Red, True)         ' ingombro
+                       Dim Prima = CType(.PictureBox1.Image, Bitmap).GetPixel(54, 100)
+                       .ToolStripButton36.PerformClick()                             ' il PNG sparisce
+                       Assert.Equal(0, CType(.PictureBox1.Image, Bitmap).GetPixel(54, 100).A)
+                       .ToolStripButton36.PerformClick()
+                       Assert.Equal(Prima, CType(.PictureBox1.Image, Bitmap).GetPixel(54, 100))
+                       Dim Impronta1 = Impronta()
+                       .ToolStripButton41.PerformClick()                             ' antialiasing
+                       Assert.NotEqual(Impronta1, Impronta())
+                       ' Intorno +, Intorno -, x1.1 e x0.9 passano dalla casella di testo.
+                       .ToolStripTextBox1.Text = "20"
+                       Assert.Equal(20, Intorno)
+                       .ToolStripButton43.PerformClick()
+                       .ToolStripButton20.PerformClick()
+                       Assert.Equal(19.2, Intorno, 6)
+                       .ToolStripButton9.PerformClick()
+                       .ToolStripButton10.PerformClick()
+                       Assert.Equal(19.2 * 1.1 * 0.9, Intorno, 6)
+                   End With
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ContornoInCorsoInfoAreaERasterSelezionato()
+        Esegui(Sub()
+                   Apri()
+                   AnteprimaContorno(0) = 4 : AnteprimaContorno(1) = 5 : NumeroAnteprimaContorno = 2   ' F1-F2
+                   Pregeo.ListaGaussx.AddRange({2000, 2040}) : Pregeo.ListaGaussy.AddRange({1035, 1035})
+                   Ridisegna2()
+                   Assert.True(Vicino(170, 182, Color.Tomato))
+                   Assert.True(Vicino(200, 35, Color.Crimson))
+                   ' Un raster caricato: il contorno arancio sempre, il riquadro rosso se selezionato.
+                   PNG(0).PNGImmagine = New Bitmap(50, 50)
+                   PNG(0).XPNG = 2010 : PNG(0).YPNG = 1030 : PNG(0).ScalaPNG = 0.2
+                   RasterTot = 1
+                   Ridisegna2()
+                   Assert.True(Vicino(141, 100, Color.Orange))
+                   RasterSelezionato = 0
+                   Ridisegna2()
+                   Assert.True(Vicino(141, 100, Color.Red))
+                   RasterTot = 0
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub SalvaUnaCopiaScriveEMPEPNGColNuovoNome()
+        Esegui(Sub()
+                   Dim Nome = Apri()
+                   Dim Copia = Path.Combine(Path.GetDirectoryName(InMaiuscolo()), "COPIA.EMP")
+                   Rispondi(Copia)
+                   Principale.SalvaUnaCopiaToolStripMenuItem.PerformClick()
+                   Dim Testo = File.ReadAllText(Copia), Immagine = File.ReadAllBytes(Path.ChangeExtension(Copia, "PNG"))
+                   Directory.Delete("/OKGEO_VISTA", True)
+                   Assert.Equal(File.ReadAllText(Nome), Testo)
+                   Assert.Equal(File.ReadAllBytes(Path.ChangeExtension(Nome, "PNG")), Immagine)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub StampaRasterPassaIlPNGAlVerboPrint()
+        Esegui(Sub()
+                   Dim Nome = Apri()
+                   ' Qui non c'è un verbo Print: la chiamata arriva e fallisce; senza PNG non parte.
+                   Dim Errore = Record.Exception(Sub() Principale.StampaRasterEStrattoToolStripMenuItem.PerformClick())
+                   Assert.IsType(Of ComponentModel.Win32Exception)(Errore)
+                   File.Delete(Path.ChangeExtension(Nome, "PNG"))
+                   Principale.StampaRasterEStrattoToolStripMenuItem.PerformClick()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ChiudiChiedePrimaDiSalvareLeModifiche()
+        Esegui(Sub()
+                   Dim Nome = Apri()
+                   LibrettoSplit.Estratto = EMP_PROVA & "8|NUOVO|1.000|2.000|" & vbCrLf
+                   SalvaModificheEstrattoSiNo = 1
+                   Dim Finestra As New Form1
+                   Dim Maniglia = Finestra.Handle
+                   Rispondi(MsgBoxResult.Yes, MsgBoxResult.Ok)
+                   Finestra.ChiudiToolStripMenuItem.PerformClick()
+                   Assert.True(Finestra.IsDisposed)
+                   Assert.Equal(LibrettoSplit.Estratto, File.ReadAllText(Nome))
+                   Assert.Equal(0, SalvaModificheEstrattoSiNo)
+               End Sub)
+    End Sub
+
+End Class
