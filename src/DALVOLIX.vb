@@ -172,6 +172,8 @@ Public Class DALVOLIX
             Try
                 Dim stream As Stream = client.OpenRead(URLCompleto)
                 Dim content As String = New StreamReader(stream).ReadToEnd()
+                ' The response is closed, or its connection stays taken and a later request waits.
+                stream.Close()
                 TextBox1.Text = content
             Catch ex As Exception
                 MessageBox.Show($"Errore durante il download del file di testo: {ex.Message}")

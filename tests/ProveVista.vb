@@ -25,21 +25,6 @@ Public Class ProveVista
         Return Nome
     End Function
 
-    ''' <summary>
-    ''' Il programma porta in maiuscolo i nomi che arrivano da una finestra o da un trascinamento, e
-    ''' su Linux li ritrova solo se il percorso è tutto maiuscolo: per questi l'estratto di prova va
-    ''' in /OKGEO_VISTA, che la prova poi cancella.
-    ''' </summary>
-    Private Function InMaiuscolo(Optional Testo As String = EMP_PROVA) As String
-        Dim Cartella = "/OKGEO_VISTA/" & UCase(Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Cartella)
-        Dim Nome = ScriviEstratto(Testo)
-        For Each F In {"ESTRATTO.EMP", "ESTRATTO.PNG"}
-            File.Copy(Path.Combine(Path.GetDirectoryName(Nome), F), Path.Combine(Cartella, F))
-        Next
-        Return Path.Combine(Cartella, "ESTRATTO.EMP")
-    End Function
-
     ''' <summary>Vero se nel quadrato di lato 2 R + 1 attorno a (X, Y) c'è un pixel esattamente del colore C.</summary>
     Private Function Vicino(X As Integer, Y As Integer, C As Color, Optional R As Integer = 2) As Boolean
         Dim B = CType(Principale.PictureBox1.Image, Bitmap)
@@ -66,10 +51,9 @@ Public Class ProveVista
     Sub ApriEstrattoMostraRasterParticelleFabbricatiMisurateENomi()
         Esegui(Sub()
                    Apri()
-                   Dim Nome = InMaiuscolo()
+                   Dim Nome = ScriviEstratto()
                    Rispondi(Nome)
                    Principale.ToolStripMenuItem2.PerformClick()
-                   Directory.Delete("/OKGEO_VISTA", True)
                    Assert.Equal(Nome, Principale.Text)
                    Assert.Equal(New Size(400, 300), Principale.PictureBox1.Image.Size)
                    Assert.True(Vicino(200, 241, Color.Green))          ' lato PF01-P2
@@ -117,10 +101,9 @@ Public Class ProveVista
     Sub TrascinareUnFileSullaFinestraLoApre()
         Esegui(Sub()
                    Apri()
-                   Dim Nome = InMaiuscolo(EMP_PROVA & PROPOSTA)
+                   Dim Nome = ScriviEstratto(EMP_PROVA & PROPOSTA)
                    Dim Dati As New DataObject(DataFormats.FileDrop, New String() {Nome})
                    Evento(Principale, "OnDragDrop", New DragEventArgs(Dati, 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy))
-                   Directory.Delete("/OKGEO_VISTA", True)
                    Assert.Equal(Nome, Principale.Text)
                    Assert.Equal(1, NumeroLineeP)
                    Assert.True(Vicino(200, 241, Color.Green))
@@ -131,12 +114,11 @@ Public Class ProveVista
     Sub ApriLavoroTeamGeoDisegnaPuntiELineeNonCongelati()
         Esegui(Sub()
                    Apri()
-                   Dim Nome = Path.Combine(Path.GetDirectoryName(InMaiuscolo()), "LAVORO.TEAMGEO.TMG")
+                   Dim Nome = Path.Combine(Path.GetDirectoryName(ScriviEstratto()), "LAVORO.TEAMGEO.TMG")
                    File.WriteAllText(Nome, "P|T1|1000.000|2000.000|0|Vertice|" & vbCrLf & "P|T2|1030.000|2040.000|0|Vertice|" & vbCrLf &
                                      "P|T3|1020.000|2010.000|0|Picchetto|" & vbCrLf & "L|1000.000|2000.000|0|1030.000|2040.000|0|MURO|" & vbCrLf)
                    Rispondi(Nome)
                    Principale.ToolStripMenuItem22.PerformClick()
-                   Directory.Delete("/OKGEO_VISTA", True)
                    Assert.Equal(3, PuntoTot)
                    Assert.Equal(1, LineaTot)
                    ' Zoom Tutto sui due vertici: Scala 10, (2000, 1030) in alto a sinistra.
@@ -306,11 +288,10 @@ Public Class ProveVista
     Sub SalvaUnaCopiaScriveEMPEPNGColNuovoNome()
         Esegui(Sub()
                    Dim Nome = Apri()
-                   Dim Copia = Path.Combine(Path.GetDirectoryName(InMaiuscolo()), "COPIA.EMP")
+                   Dim Copia = Path.Combine(Path.GetDirectoryName(ScriviEstratto()), "COPIA.EMP")
                    Rispondi(Copia)
                    Principale.SalvaUnaCopiaToolStripMenuItem.PerformClick()
                    Dim Testo = File.ReadAllText(Copia), Immagine = File.ReadAllBytes(Path.ChangeExtension(Copia, "PNG"))
-                   Directory.Delete("/OKGEO_VISTA", True)
                    Assert.Equal(File.ReadAllText(Nome), Testo)
                    Assert.Equal(File.ReadAllBytes(Path.ChangeExtension(Nome, "PNG")), Immagine)
                End Sub)
