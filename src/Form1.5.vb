@@ -148,6 +148,12 @@ Partial Public Class Form1
         If PictureBox1.Image IsNot Nothing Then Ridisegna2()
     End Sub
 
+    Private Sub ToolStripContainer1_MouseWheel(sender As Object, e As MouseEventArgs) Handles ToolStripContainer1.MouseWheel
+        ' Sotto Mono la rotella arriva al controllo col fuoco, il contenitore: sopra la vista si passa a lei.
+        Dim P As Point = PictureBox1.PointToClient(Cursor.Position)
+        If PictureBox1.ClientRectangle.Contains(P) Then PictureBox1_MouseWheel(PictureBox1, New MouseEventArgs(e.Button, e.Clicks, P.X, P.Y, e.Delta))
+    End Sub
+
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
         ' Il tasto destro trascina la vista (PAN Dinamico); il sinistro passa il clic al comando attivo.
         PosizMouX = e.X
