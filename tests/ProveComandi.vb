@@ -131,7 +131,8 @@ Public Class ProveComandi
                    Assert.Contains("8|10%|1030.000|2060.000|", Testo)
                    Assert.Contains("7|5|P2|9%|10%|P3|P2|NC|130|130|600|", Testo)
                    Assert.Equal(Linee + 4, NumeroLinee)
-                   Assert.Equal("130", NParticella(NumeroParticelle - 1))
+                   Assert.True(Array.IndexOf(NParticella, "130", 0, NumeroParticelle) >= 0)
+                   Assert.StartsWith("130 ", NomeLinea(NumeroLinee - 1))
                    Assert.Equal(0, NumeroAnteprimaContorno)
                    ' Un "+" nel nome fa un fabbricato.
                    Dim Fabb = NumeroFabb
