@@ -7,6 +7,9 @@ Partial Public Class Form1
         ToolStrip5.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
         ToolStripContainer1.TopToolStripPanel.AutoSize = False
         CreaCartellaOK_Geo()
+        ' Le altre viste S/N partono dai valori dei loro moduli; i punti partono visibili, così il
+        ' primo Punti S/N li nasconde e i file di soli punti (XYZ, CSV, AGG) si vedono.
+        Configura.PuntiSiNo = 1
     End Sub
 
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
