@@ -6,7 +6,7 @@ command -v mono >/dev/null || MANCA=1
 command -v xvfb-run >/dev/null || MANCA=1
 command -v xmessage >/dev/null || MANCA=1
 [ -e /usr/lib/libgdiplus.so ] || MANCA=1
-python3 -c "import pyftpdlib" 2>/dev/null || MANCA=1
+/usr/bin/python3 -c "import pyftpdlib" 2>/dev/null || MANCA=1
 if [ $MANCA = 1 ]; then
     export DEBIAN_FRONTEND=noninteractive
     apt-get update
