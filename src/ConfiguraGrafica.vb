@@ -106,6 +106,13 @@ Module ConfiguraGrafica
         Pregeo.ListaGaussy.Clear()
         Ridisegna2()
     End Sub
+    ''' <summary>
+    ''' La riga 6|INQUADRAMENTO| del PNG dell'estratto com'è ora (angolo e scala), che Salva
+    ''' Modifiche EMP scrive al posto della vecchia.
+    ''' </summary>
+    Public Sub RigaInquadramento()
+        TempNuovoInquadramento = "6|INQUADRAMENTO|" & Replace(Trim(Format(PosBitmapY, "#########0.000########")), ",", ".") & "|" & Replace(Trim(Format(PosBitmapX, "#########0.000########")), ",", ".") & "|" & Replace(ScalaImmagine.ToString, ",", ".") & "|0|0|0|" & vbCrLf
+    End Sub
     Public Sub SalvaModifiche()
         If LibrettoSplit.Estratto = "" Then
             ' With no extract loaded, a minimal one is built: a header record 0 and an

@@ -8,7 +8,7 @@ Public Class Form6
         ' Il punto indicato sul PNG (ClickRaster) va in Est/Nord battuti: il PNG si sposta con lui.
         PosBitmapX = PosBitmapX + Val(TextBox1.Text) - PrimoPuntoX
         PosBitmapY = PosBitmapY + Val(TextBox2.Text) - PrimoPuntoY
-        TempNuovoInquadramento = "6|INQUADRAMENTO|" & Replace(Trim(Format(PosBitmapY, "#########0.000########")), ",", ".") & "|" & Replace(Trim(Format(PosBitmapX, "#########0.000########")), ",", ".") & "|" & Replace(ScalaImmagine.ToString, ",", ".") & "|0|0|0|" & vbCrLf
+        RigaInquadramento()
         Ridisegna2()
     End Sub
 

@@ -10,7 +10,7 @@ Public Class Form7
         ' L'angolo in alto a sinistra del PNG dell'estratto, battuto a mano.
         PosBitmapX = Val(TextBox1.Text)
         PosBitmapY = Val(TextBox2.Text)
-        TempNuovoInquadramento = "6|INQUADRAMENTO|" & Replace(Trim(Format(PosBitmapY, "#########0.000########")), ",", ".") & "|" & Replace(Trim(Format(PosBitmapX, "#########0.000########")), ",", ".") & "|" & Replace(ScalaImmagine.ToString, ",", ".") & "|0|0|0|" & vbCrLf
+        RigaInquadramento()
         Ridisegna2()
     End Sub
 
