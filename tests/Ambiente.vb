@@ -1,5 +1,6 @@
 Imports System.Threading
 Imports System.Runtime.ExceptionServices
+Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -35,6 +36,21 @@ Friend Module Ambiente
         For Each V In Valori
             Risposte.Enqueue(V)
         Next
+    End Sub
+
+    ''' <summary>Una risposta che passa ad Annota il testo della finestra di messaggio (il titolo
+    ''' per le altre finestre) e la chiude con OK.</summary>
+    Public Function LeggiMessaggio(Annota As Action(Of String)) As Action(Of Form)
+        Return Sub(f)
+                   Dim C = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                   Annota(If(C Is Nothing, f.Text, C.GetValue(f)))
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
+    ''' <summary>Solleva l'evento protetto Nome (OnMouseDown, OnClick...) di C come farebbe l'utente.</summary>
+    Public Sub Evento(C As Control, Nome As String, Argomenti As EventArgs)
+        GetType(Control).GetMethod(Nome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {Argomenti})
     End Sub
 
     Public ReadOnly Property Principale As OK_GeoVisualizzaAnteprima.Form1

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' I comandi di disegno: si armano dal menu, ogni clic sinistro sul PictureBox passa da
@@ -21,16 +20,12 @@ Public Class ProveComandi
     End Function
 
     Private Sub Clic(X As Double, Y As Double)
-        Dim M = GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance)
-        M.Invoke(Principale.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, CInt((X - CentroX) * Scala), CInt((CentroY - Y) * Scala), 0)})
+        Evento(Principale.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt((X - CentroX) * Scala), CInt((CentroY - Y) * Scala), 0))
     End Sub
 
     ''' <summary>Risponde OK al prossimo MsgBox e ne conserva il testo in Letto.</summary>
     Private Function Leggi() As Action(Of Form)
-        Return Sub(f)
-                   Letto = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                   f.DialogResult = DialogResult.OK
-               End Sub
+        Return LeggiMessaggio(Sub(t) Letto = t)
     End Function
 
     Private Function Indice(Nome As String) As Integer

@@ -1,5 +1,4 @@
 Imports System.Net.Sockets
-Imports System.Reflection
 
 ''' <summary>
 ''' La finestra DALVOLIX contro i due servitori di prova su 127.0.0.1 (porte di tests/App.config):
@@ -61,11 +60,7 @@ Public Class ProveDalvolix
 
     ''' <summary>Una risposta che annota il testo della finestra di messaggio e la chiude.</summary>
     Private Function Annota() As Action(Of Form)
-        Return Sub(f)
-                   Dim C = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                   Messaggi.Add(If(C Is Nothing, f.Text, C.GetValue(f)))
-                   f.DialogResult = DialogResult.OK
-               End Sub
+        Return LeggiMessaggio(AddressOf Messaggi.Add)
     End Function
 
     ''' <summary>Le voci di un elenco in ordine (l'elenco locale viene nell'ordine del disco).</summary>
@@ -122,7 +117,7 @@ Public Class ProveDalvolix
         Esegui(Sub()
                    Dim F = Apri()
                    F.ListBox4.SelectedItem = "67890"
-                   GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(F.ListBox4, {EventArgs.Empty})
+                   Evento(F.ListBox4, "OnClick", EventArgs.Empty)
                    Assert.Equal("PD_67890_F2.PNG", Voci(F.ListaImmagini))
                End Sub)
     End Sub

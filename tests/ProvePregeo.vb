@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' I file di Pregeo (J9-J16) aperti dai loro menu, e le regole sotto: estratto diviso e ricomposto,
@@ -205,10 +204,7 @@ Public Class ProvePregeo
         Esegui(Sub()
                    Clipboard.Clear()
                    File.Delete(Lavoro("Estratto.EMP"))
-                   Rispondi(New Action(Of Form)(Sub(f)
-                                                    Testo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                                    f.DialogResult = DialogResult.OK
-                                                End Sub))
+                   Rispondi(LeggiMessaggio(Sub(t) Testo = t))
                    Principale.ToolStripMenuItem10.PerformClick()
                End Sub)
         Assert.Equal("Gli Appunti non contengono testo!", Testo)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' La vista (Ridisegna2) e i lavori J1-J8. Il riquadro è fissato a 400 x 300 px: Zoom Tutto porta
@@ -42,10 +41,6 @@ Public Class ProveVista
             Return Convert.ToBase64String(M.ToArray)
         End Using
     End Function
-
-    Private Sub Evento(C As Control, Nome As String, Argomenti As EventArgs)
-        GetType(Control).GetMethod(Nome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {Argomenti})
-    End Sub
 
     <Fact>
     Sub ApriEstrattoMostraRasterParticelleFabbricatiMisurateENomi()
