@@ -287,7 +287,7 @@ Module ConfiguraGrafica
         ' CentroX is the left edge of the view. It is moved left by half the unused width, so an
         ' 800 px box at Scala 2 over a 400-wide extent gives no shift.
         CentroX = Limitex1 - (Form1.PictureBox1.Width / Scala - Math.Abs(Limitex1 - Limitex2)) / 2
-        CentroY = LimiteY2 - (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
+        CentroY = LimiteY2 + (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
         Ridisegna2()
     End Sub
     ''' <summary>
@@ -599,7 +599,7 @@ Module ConfiguraGrafica
                 Scala = FY
             End If
             CentroX = Limitex1 - (Form1.PictureBox1.Width / Scala - Math.Abs(Limitex1 - Limitex2)) / 2
-            CentroY = LimiteY2 - (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
+            CentroY = LimiteY2 + (Form1.PictureBox1.Height / Scala - Math.Abs(LimiteY1 - LimiteY2)) / 2
         Else
             Zoom_Tutto()
         End If

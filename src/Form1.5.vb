@@ -6,6 +6,8 @@ Partial Public Class Form1
         ' coprendo i menu: la barra si impila in verticale e il pannello tiene l'altezza delle sue righe.
         ToolStrip5.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
         ToolStripContainer1.TopToolStripPanel.AutoSize = False
+        ' The focus sits on the top panel, which takes the arrows as dialog keys: they go on to Form1_KeyDown.
+        AddHandler ToolStripContainer1.TopToolStripPanel.PreviewKeyDown, Sub(s, a) If a.KeyCode >= Keys.Left And a.KeyCode <= Keys.Down Then a.IsInputKey = True
         CreaCartellaOK_Geo()
         ' Le altre viste S/N partono dai valori dei loro moduli; i punti partono visibili, così il
         ' primo Punti S/N li nasconde e i file di soli punti (XYZ, CSV, AGG) si vedono.

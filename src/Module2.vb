@@ -155,7 +155,7 @@ Module Module2
     Public Sub zoom_step3()
         Dim iRas As Integer
         ' Two images go in a row right of iRas-1, and the third goes below iRas-1.
-        For iRas = 1 To RasterTot - 2 Step 3
+        For iRas = 1 To RasterTot - 1 Step 3
             PNG(iRas).XPNG = PNG(iRas - 1).XPNG + PNG(iRas - 1).PNGImmagine.Width * PNG(iRas - 1).ScalaPNG
             PNG(iRas).YPNG = PNG(iRas - 1).YPNG
             PNG(iRas + 1).XPNG = PNG(iRas).XPNG + PNG(iRas).PNGImmagine.Width * PNG(iRas).ScalaPNG

@@ -303,6 +303,10 @@ Public Class ProveRaster
                    Assert.Equal({"1000,5000", "1100,5000", "1000,4950", "1060,4950"}, Posti())
                    Principale.AffiancaStep3ToolStripMenuItem1.PerformClick()
                    Assert.Equal({"1000,5000", "1100,5000", "1300,5000", "1000,4950"}, Posti())
+                   ' With two rasters Step 3 places the second beside the first.
+                   RasterTot = 2 : PNG(1).XPNG = 0 : PNG(1).YPNG = 0
+                   Principale.AffiancaStep3ToolStripMenuItem.PerformClick()
+                   Assert.Equal("1100,5000", Posti()(1))
                End Sub)
     End Sub
 

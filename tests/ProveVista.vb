@@ -11,7 +11,7 @@ Public Class ProveVista
         "8|N1|1015.000|2000.000|1|" & vbCrLf & "8|N2|1015.000|2040.000|1|" & vbCrLf & "7|2|N1|N2|NC|126|126|600|" & vbCrLf
 
     Private Function Apri(Optional Testo As String = EMP_PROVA) As String
-        PuntoTot = 0 : LineaTot = 0 : RasterTot = 0 : RasterSelezionato = -1 : NumeroAnteprimaContorno = 0
+        PuntoTot = 0 : LineaTot = 0 : RasterTot = 0 : RasterSelezionato = -1 : NumeroAnteprimaContorno = 0 : Scala = 1 : CentroX = 0 : CentroY = 0
         Pregeo.ListaGaussx.Clear() : Pregeo.ListaGaussy.Clear()
         AntiAliasing = -1 : MappaSino = 1 : EstrattoSiNo = 1 : MisurateSiNo = 1 : PropostaSiNo = -1
         MostraNomeProposta = 0 : ContornoMappa = 1 : IngombroDisegno = 1 : Configura.PuntiSiNo = 0
@@ -158,21 +158,37 @@ Public Class ProveVista
                End Sub)
     End Sub
 
+    ''' <summary>The box X1..X2, Y1..Y2 fills the 400 x 300 view on one side and is centred on the other.</summary>
+    Private Sub Centrato(X1 As Double, Y1 As Double, X2 As Double, Y2 As Double)
+        Dim Sinistra = (X1 - CentroX) * Scala, Destra = 400 - (X2 - CentroX) * Scala
+        Dim Sopra = (CentroY - Y2) * Scala, Sotto = 300 - (CentroY - Y1) * Scala
+        Assert.Equal(Sinistra, Destra, 6)
+        Assert.Equal(Sopra, Sotto, 6)
+        Assert.Equal(0, Math.Min(Sinistra, Sopra), 6)
+    End Sub
+
     <Fact>
-    Sub ZoomTuttoCentraLIngombroERiempieUnLato()
+    Sub ZoomTuttoERasterCentranoUnIngombroLargoOAlto()
         Esegui(Sub()
-                   Apri(EMP_PROVA & PROPOSTA)
-                   Principale.ToolStripButton1.PerformClick()
-                   Principale.ToolStripButton4.PerformClick()
-                   Principale.TuttoToolStripMenuItem.PerformClick()
-                   Dim Sinistra = (Limitex1 - CentroX) * Scala, Destra = 400 - (Limitex2 - CentroX) * Scala
-                   Dim Sopra = (CentroY - LimiteY2) * Scala, Sotto = 300 - (CentroY - LimiteY1) * Scala
-                   Assert.Equal(Sinistra, Destra, 6)
-                   Assert.Equal(Sopra, Sotto, 6)
-                   Assert.Equal(0, Math.Min(Sinistra, Sopra), 6)
-                   ' L'ingombro (rosso, sotto a tutto) e il contorno del PNG (arancio) si vedono sul bordo.
-                   Assert.True(Vicino(23, 100, Color.Red))
-                   Assert.True(Vicino(24, 100, Color.Orange))
+                   ' A parcel 200 wide and 20 tall, then one 20 wide and 200 tall, with a small PNG inside.
+                   For Each Angolo In {"1020.000|2200.000", "1200.000|2020.000"}
+                       Dim NE = Split(Angolo, "|")
+                       Apri("8|A|1000.000|2000.000|1|" & vbCrLf & "8|B|1000.000|" & NE(1) & "|1|" & vbCrLf & "8|C|" & Angolo & "|1|" & vbCrLf &
+                            "8|D|" & NE(0) & "|2000.000|1|" & vbCrLf & "7|5|A|B|C|D|A|NC|125|125|4000|" & vbCrLf & "6|INQUADRAMENTO|1010.000|2005.000|0.05|0|0|0|" & vbCrLf)
+                       Principale.ToolStripButton1.PerformClick()
+                       Principale.TuttoToolStripMenuItem.PerformClick()
+                       Assert.InRange(Math.Abs(Limitex2 - Limitex1) + Math.Abs(LimiteY2 - LimiteY1), 220, 222)
+                       Centrato(Limitex1, LimiteY1, Limitex2, LimiteY2)
+                   Next
+                   ' Raster frames the PNG alone, here 300 x 50 px.
+                   Dim Nome = ScriviEstratto()
+                   Using B As New Bitmap(300, 50)
+                       B.Save(Path.ChangeExtension(Nome, "PNG"), Imaging.ImageFormat.Png)
+                   End Using
+                   Module1.Commando = Nome
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Principale.RasterToolStripMenuItem.PerformClick()
+                   Centrato(PosBitmapX, PosBitmapY - 50 * ScalaImmagine, PosBitmapX + 300 * ScalaImmagine, PosBitmapY)
                End Sub)
     End Sub
 
