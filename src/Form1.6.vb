@@ -159,7 +159,7 @@ Partial Public Class Form1
                 Next
                 MsgBox(PuntoMouseNome & vbCrLf & vbCrLf & Riga, MsgBoxStyle.OkOnly, "Misurate da un PF")
 
-            Case Sposta_Raster2p, Cornice, Cornice2, Inquadra_Immagine, Scala_Grafica2, Info_Punto1
+            Case Sposta_Raster2p, Cornice, Cornice2, Inquadra_Immagine, Scala_Grafica2
                 ClickRaster()
         End Select
     End Sub

@@ -2,9 +2,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Passi dei comandi sui raster (Sposta_Raster2p, Cornice, Cornice2, Inquadra_Immagine,
-    ''' Scala_Grafica2) per il clic in IncrocioXX/IncrocioYY. Info_Punto1 non ha passo: nessuna voce
-    ''' lo avvia.
+    ''' Steps of the raster commands (Sposta_Raster2p, Cornice, Cornice2, Inquadra_Immagine,
+    ''' Scala_Grafica2) for the click at IncrocioXX/IncrocioYY.
     ''' </summary>
     Public Sub ClickRaster()
         Dim W, H As Integer

@@ -1414,11 +1414,15 @@ Sub AzzeraVariabili()
         If BitMap Is Nothing Then
         Else
             BitMap.Dispose()
+            BitMap = Nothing
         End If
 
         MancaImmagine = 0
 
         Libretto = ""
+        LibrettoSplit.Estratto = ""
+        TempNuovoInquadramento = ""
+        TempEstrattoScala = ""
     End If
 
     AzzeraVariabiliSiNo = 0
@@ -1523,11 +1527,11 @@ Sub CreaEstrattodaEXCEL()
 
     Testo = Clipboard.GetText
     Testo = Replace(Testo, vbTab, "|")
-    TempEstratto = Split(Testo, vbCrLf)
+    TempEstratto = Split(Replace(Testo, vbCrLf, vbLf), vbLf)
 
     For i = 0 To UBound(TempEstratto) - 1
         ' Each clipboard row becomes a point row; the second and third columns land in fields 2
-        ' and 3 (read back as Y and X). The last element, left empty by the trailing CRLF of a
+        ' and 3 (read back as Y and X). The last element, left empty by the trailing line end of a
         ' spreadsheet copy, is skipped.
         TempEstratto(i) = "8|" & TempEstratto(i)
     Next

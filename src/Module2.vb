@@ -55,7 +55,7 @@ Module Module2
         ' With no matching extract, the PictureBox5 image is saved as Dioptra.PNG. The PNG check
         ' below then finds it, so MancaImmagine ends as 1.
         If NomeEstratto = "" Then
-            PlanimetriePresenti = CartellaOK_Geo & "\Dioptra.PNG"
+            PlanimetriePresenti = IO.Path.GetFullPath(CartellaOK_Geo & "\Dioptra.PNG")
             Form1.PictureBox5.Image.Save(PlanimetriePresenti)
             NomeEstratto = PlanimetriePresenti
         End If
