@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Installa su Debian quel che serve per compilare, avviare e provare il programma.
+# Installs on Debian what is needed to build, start and test the program.
 set -e
 MANCA=0
 command -v mono >/dev/null || MANCA=1

@@ -107,8 +107,8 @@ Module ConfiguraGrafica
         Ridisegna2()
     End Sub
     ''' <summary>
-    ''' La riga 6|INQUADRAMENTO| del PNG dell'estratto com'è ora (angolo e scala), che Salva
-    ''' Modifiche EMP scrive al posto della vecchia.
+    ''' The 6|INQUADRAMENTO| row of the extract's PNG as it is now (corner and scale), which Salva
+    ''' Modifiche EMP writes over the old one.
     ''' </summary>
     Public Sub RigaInquadramento()
         TempNuovoInquadramento = "6|INQUADRAMENTO|" & Replace(Trim(Format(PosBitmapY, "#########0.000########")), ",", ".") & "|" & Replace(Trim(Format(PosBitmapX, "#########0.000########")), ",", ".") & "|" & Replace(ScalaImmagine.ToString, ",", ".") & "|0|0|0|" & vbCrLf

@@ -1,10 +1,10 @@
-' Decodifica della mappa raster. Cornice (cartiglio) e reticolo si trovano davvero dai pixel: le
-' righe e le colonne con più di metà dei pixel scuri sono linee lunghe, le esterne fanno la
-' cornice, le interne il reticolo. Leggere le coordinate e la scala stampate sulla mappa vorrebbe
-' un OCR, che qui non c'è: stand-in, nessuna parola letta (ParolaNord/ParolaEst vuote); la scala
-' viene dal passo del reticolo, le cui linee distano 100 m come le disegna Mostra Struttura
-' (senza reticolo resta quella di prima, 1 se non ce n'era); Nord ed Est battuti poi valgono per
-' l'angolo in alto a sinistra della cornice (ParametroNord/ParametroEst, 0 senza cornice).
+' Decoding of the raster map. Frame (cartiglio) and grid are really found from the pixels: rows
+' and columns with more than half of their pixels dark are long lines, the outer ones make the
+' frame, the inner ones the grid. Reading the coordinates and scale printed on the map would need
+' OCR, which is missing here: stand-in, no word read (ParolaNord/ParolaEst empty); the scale
+' comes from the grid step, whose lines are 100 m apart as Mostra Struttura draws them
+' (without a grid the previous one stays, 1 if there was none); North and East typed in later
+' refer to the top left corner of the frame (ParametroNord/ParametroEst, 0 without a frame).
 Module DecodificaMappa
 
     Public PNG(1000) As A_PNG
@@ -32,7 +32,7 @@ Module DecodificaMappa
         Runtime.InteropServices.Marshal.Copy(Dati.Scan0, Pixel, 0, W * H)
         Immagine.UnlockBits(Dati)
 
-        ' Scuro: pieno e con la somma di rosso, verde e blu sotto la metà.
+        ' Dark: opaque, with the sum of red, green and blue under half.
         For Y = 0 To H - 1
             For X = 0 To W - 1
                 Dim C As Color = Color.FromArgb(Pixel(Y * W + X))
@@ -67,7 +67,7 @@ Module DecodificaMappa
                 .NuparY = LineeY.Count - 2
                 If .NuparY > 0 Then .Y2 = LineeY(1) : .Y3 = LineeY(.NuparY)
                 If .NuparY > 1 Then .YYY = (.Y3 - .Y2) / (.NuparY - 1)
-                ' Margini: dal bordo dell'immagine alla linea della cornice.
+                ' Margins: from the edge of the image to the frame line.
                 CorniceX1 = .X1
                 CorniceY1 = .Y1
                 CorniceX2 = W - 1 - .X4
@@ -88,15 +88,15 @@ Module DecodificaMappa
                 Scala = 1
             End If
             .ScalaMappa = Scala
-            ' Dove va l'angolo in alto a sinistra del raster, come lo mette Applica Georeferenziazione.
+            ' Where the raster's top left corner goes, as Applica Georeferenziazione places it.
             .IEST = Val(.ParolaEst) - .ParametroEst * .ScalaMappa
             .INORD = Val(.ParolaNord) + .ParametroNord * .ScalaMappa
         End With
     End Sub
 
     ''' <summary>
-    ''' Le posizioni delle linee lunghe: i conteggi sopra metà Lunghezza, la prima di ogni gruppo di
-    ''' posizioni vicine (una linea spessa conta una volta).
+    ''' The positions of the long lines: counts above half Lunghezza, the first of each group of
+    ''' adjacent positions (a thick line counts once).
     ''' </summary>
     Private Function LineeLunghe(Conteggi() As Integer, Lunghezza As Integer) As List(Of Integer)
         Dim Linee As New List(Of Integer)

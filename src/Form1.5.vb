@@ -2,21 +2,21 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Sotto Mono la barra di destra resta orizzontale e il pannello in alto si dimensiona male,
-        ' coprendo i menu: la barra si impila in verticale e il pannello tiene l'altezza delle sue righe.
+        ' Under Mono the right-hand bar stays horizontal and the top panel is sized wrongly,
+        ' covering the menus: the bar stacks vertically and the panel keeps the height of its rows.
         ToolStrip5.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
         ToolStripContainer1.TopToolStripPanel.AutoSize = False
         ' The focus sits on the top panel, which takes the arrows as dialog keys: they go on to Form1_KeyDown.
         AddHandler ToolStripContainer1.TopToolStripPanel.PreviewKeyDown, Sub(s, a) If a.KeyCode >= Keys.Left And a.KeyCode <= Keys.Down Then a.IsInputKey = True
         CreaCartellaOK_Geo()
-        ' Le altre viste S/N partono dai valori dei loro moduli; i punti partono visibili, così il
-        ' primo Punti S/N li nasconde e i file di soli punti (XYZ, CSV, AGG) si vedono.
+        ' The other S/N views start from their modules' values; points start visible, so the
+        ' first Punti S/N hides them and point-only files (XYZ, CSV, AGG) show their points.
         Configura.PuntiSiNo = 1
     End Sub
 
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        ' Un file sulla riga di comando si apre come da Apri Estratto, senza finestra di dialogo,
-        ' quando la vista ha le sue misure (sotto Mono nel Load è ancora larga 0 e Zoom Tutto darebbe NaN).
+        ' A file on the command line opens as from Apri Estratto, without a dialog, once the
+        ' view has its size (under Mono it is still 0 wide in Load and Zoom Tutto would give NaN).
         If My.Application.CommandLineArgs.Count > 0 Then
             Commando = My.Application.CommandLineArgs(0)
             ToolStripMenuItem2_Click(sender, e)
@@ -24,7 +24,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PrimoStatoAnnulla()
-        ' L'estratto appena aperto è il primo stato, così la prima modifica si può annullare.
+        ' The extract just opened is the first state, so the first change can be undone.
         Sorry.Clear()
         SorryCount = 0
         SorryIndice = -1
@@ -148,19 +148,19 @@ Partial Public Class Form1
     End Sub
 
     Private Sub PictureBox1_Resize(sender As Object, e As EventArgs) Handles PictureBox1.Resize
-        ' Prima del primo disegno non c'è niente da ridisegnare; i ridimensionamenti dentro
-        ' InitializeComponent arrivano quando Form1 non esiste ancora.
+        ' Before the first drawing there is nothing to redraw; the resizes inside
+        ' InitializeComponent come when Form1 does not exist yet.
         If PictureBox1.Image IsNot Nothing Then Ridisegna2()
     End Sub
 
     Private Sub ToolStripContainer1_MouseWheel(sender As Object, e As MouseEventArgs) Handles ToolStripContainer1.MouseWheel
-        ' Sotto Mono la rotella arriva al controllo col fuoco, il contenitore: sopra la vista si passa a lei.
+        ' Under Mono the wheel goes to the focused control, the container: over the view it is passed on.
         Dim P As Point = PictureBox1.PointToClient(Cursor.Position)
         If PictureBox1.ClientRectangle.Contains(P) Then PictureBox1_MouseWheel(PictureBox1, New MouseEventArgs(e.Button, e.Clicks, P.X, P.Y, e.Delta))
     End Sub
 
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
-        ' Il tasto destro trascina la vista (PAN Dinamico); il sinistro passa il clic al comando attivo.
+        ' Right button drags the view (PAN Dinamico); the left passes the click to the active command.
         PosizMouX = e.X
         PosizMouY = e.Y
         If e.Button = MouseButtons.Left Then

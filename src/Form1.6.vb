@@ -2,7 +2,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Esegue il passo del comando di disegno attivo (Comando_Disegno) sul punto cliccato
+    ''' Runs the step of the active drawing command (Comando_Disegno) at the clicked point
     ''' IncrocioXX/IncrocioYY.
     ''' </summary>
     Public Sub EseguiClick()
@@ -12,7 +12,7 @@ Partial Public Class Form1
 
         Select Case Comando_Disegno
             Case Disegna_Punto_Estratto
-                ' NuovoPunto salva il punto nuovo; un punto esistente non aggiunge nulla.
+                ' NuovoPunto saves the new point; an existing point adds nothing.
                 I = PuntoNumero
                 NuovoPunto()
                 If PuntoNumero > I Then Salvaundo()
@@ -23,13 +23,13 @@ Partial Public Class Form1
                 Ridisegna2()
 
             Case Disegna_Particella
-                ' Alla chiusura del contorno IlPiuVicinoPunto apre Form3, che salva.
+                ' On closing the outline, IlPiuVicinoPunto opens Form3, which saves.
                 IlPiuVicinoPunto()
                 Ridisegna2()
 
             Case Punto_Medio, Punto_Allineato, Punto_Squadro, Info_Distanza2P
-                ' Due punti indicati (agganciati entro Intorno / 2), poi il calcolo; il comando resta
-                ' attivo per la coppia seguente.
+                ' Two picked points (snapped within Intorno / 2), then the calculation; the command
+                ' stays active for the next pair.
                 TrovaPunto()
                 If PrimoPunto = 0 Then
                     PrendiPrimoPunto("Secondo Punto")
@@ -49,14 +49,14 @@ Partial Public Class Form1
                     Case Info_Distanza2P
                         D = Math.Sqrt((SecondoPuntoX - PrimoPuntoX) ^ 2 + (SecondoPuntoY - PrimoPuntoY) ^ 2)
                         Riga = PrimoPuntoNome & "-" & SecondoPuntoNome & " = " & Replace(Format(D, "####0.000"), ",", ".")
-                        ' Ogni distanza si aggiunge alla lista che apre Lista Distanze.
+                        ' Each distance is added to the list that Lista Distanze opens.
                         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\DISTANZE.TXT", Riga & vbCrLf, True, System.Text.Encoding.ASCII)
                         MsgBox(Riga, MsgBoxStyle.OkOnly, "Info Distanza")
                 End Select
 
             Case Disegno_Punto_SU_Contorno
-                ' Primo e secondo punto di un lato, poi il nuovo punto: la proiezione del clic sul
-                ' lato, che va tra i due nomi in ogni contorno che ha quel lato.
+                ' First and second point of a side, then the new point: the click projected on it,
+                ' placed between the two names in each outline with that side.
                 TrovaPunto()
                 If PrimoPunto < 2 And PuntoMouseNome = "*" Then Exit Sub
                 Select Case PrimoPunto
@@ -83,8 +83,8 @@ Partial Public Class Form1
                 End Select
 
             Case SpostaPuntoEstratto
-                ' Il punto indicato va nel secondo clic: cambia la sua riga 8|, i contorni lo
-                ' seguono perché lo nominano.
+                ' The picked point moves to the second click: its 8| row changes, the outlines
+                ' follow it as they name it.
                 TrovaPunto()
                 If PrimoPunto = 0 Then
                     If PuntoMouseNome <> "*" Then PrendiPrimoPunto("Al Punto ...")
@@ -106,8 +106,8 @@ Partial Public Class Form1
                 ModificaEstratto()
 
             Case Elimina_Punto_Estratto
-                ' Solo i punti inseriti nel programma (nome che finisce con %) si eliminano, con la
-                ' loro riga 8| e i loro nomi nei contorni.
+                ' Only points inserted in the program (name ending in %) are deleted, with their
+                ' 8| row and their names in the outlines.
                 TrovaPunto()
                 If Strings.Right(PuntoMouseNome, 1) <> "%" Then
                     MsgBox("Si eliminano solo i Punti inseriti (%)" & vbCrLf & PuntoMouseNome, MsgBoxStyle.OkOnly, "Elimina Punto Estratto")
@@ -123,8 +123,8 @@ Partial Public Class Form1
                 ModificaEstratto()
 
             Case Info_Area
-                ' I punti indicati formano il poligono; cliccare di nuovo sul primo lo chiude e
-                ' mostra l'area con la formula di Gauss.
+                ' The picked points form the polygon; clicking the first one again closes it and
+                ' shows the area by Gauss's formula.
                 TrovaPunto()
                 If Pregeo.ListaGaussx.Count > 2 AndAlso Math.Sqrt((PuntoMouseX - Pregeo.ListaGaussx(0)) ^ 2 + (PuntoMouseY - Pregeo.ListaGaussy(0)) ^ 2) < Intorno / 2 Then
                     Pregeo.ListaGaussx.Add(Pregeo.ListaGaussx(0))
@@ -148,7 +148,7 @@ Partial Public Class Form1
                 MsgBox(Configura.Nome & vbCrLf & "E " & Replace(Format(Configura.X, "0.000"), ",", ".") & vbCrLf & "N " & Replace(Format(Configura.Y, "0.000"), ",", ".") & vbCrLf & "Z " & Replace(Format(Configura.Z, "0.000"), ",", "."), MsgBoxStyle.OkOnly, "Info Punto")
 
             Case Info_MisurateDa1PF
-                ' Le righe 6|DISTANZA| dell'estratto che partono dal PF indicato o vi arrivano.
+                ' The extract's 6|DISTANZA| rows that start or end at the picked PF.
                 TrovaPunto()
                 Riga = ""
                 For I = 0 To UBound(SplitEMP) - 1
@@ -165,7 +165,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Il punto indicato diventa il primo del comando; Label1 chiede il passo seguente.
+    ''' The picked point becomes the command's first; Label1 asks for the next step.
     ''' </summary>
     Private Sub PrendiPrimoPunto(Prossimo As String)
         PrimoPuntoX = PuntoMouseX : PrimoPuntoY = PuntoMouseY : PrimoPuntoZ = PuntoMouseZ
@@ -175,8 +175,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Sostituisce Vecchio con Nuovo in ogni riga di LibrettoSplit.Estratto7 e corregge il numero dei
-    ''' vertici nella prima riga del contorno (le righe "7|0|" lo continuano).
+    ''' Replaces Vecchio with Nuovo in every row of LibrettoSplit.Estratto7 and corrects the vertex
+    ''' count in the first row of the outline (the "7|0|" rows continue it).
     ''' </summary>
     Private Sub CambiaContorni(Vecchio As String, Nuovo As String)
         Dim Righe = Split(LibrettoSplit.Estratto7, vbCrLf)
@@ -197,8 +197,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Dopo una modifica delle righe: le unisce, salva il file, ricarica il disegno, memorizza lo
-    ''' stato per Annulla e ridisegna.
+    ''' After a change to the rows: joins them, saves the file, reloads the drawing, stores the
+    ''' state for Annulla and redraws.
     ''' </summary>
     Private Sub ModificaEstratto()
         ComponiEstratto()

@@ -9,7 +9,7 @@ Partial Public Class Form1
         Dim W, H As Integer
         Select Case Comando_Disegno
             Case Sposta_Raster2p
-                ' Il punto si aggancia entro Intorno / 2, che Seleziona 2 Punti prende dalla casella.
+                ' Points snap within Intorno / 2, which Seleziona 2 Punti takes from its text box.
                 TrovaPunto()
                 If PrimoPunto = 0 Then
                     PrimoPuntoX = PuntoMouseX
@@ -29,8 +29,8 @@ Partial Public Class Form1
                 End If
 
             Case Cornice, Cornice2
-                ' I due angoli della finestra, in alto a sinistra e in basso a destra, diventano i
-                ' pixel del raster selezionato e poi i margini, mostrati come dopo la ricerca.
+                ' The two corners of the window, top left and bottom right, become the selected
+                ' raster's pixels and then the margins, shown as after the search.
                 W = PNG(RasterSelezionato).PNGImmagine.Width
                 H = PNG(RasterSelezionato).PNGImmagine.Height
                 If PrimoPunto = 0 Then

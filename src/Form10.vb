@@ -1,7 +1,7 @@
 Public Class Form10
 
     Private Sub Form10_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' I livelli sono i Codice dei Punto e delle Linea.
+        ' Layers are the Codice values of Punto and Linea.
         ListBox1.Items.Clear()
         For I = 0 To PuntoTot - 1
             If Not ListBox1.Items.Contains(Punto(I).Codice & "") Then ListBox1.Items.Add(Punto(I).Codice & "")
@@ -20,7 +20,7 @@ Public Class Form10
     End Sub
 
     ''' <summary>
-    ''' Congela (-1, non disegnato) o scongela (0) il livello selezionato.
+    ''' Freezes (-1, not drawn) or thaws (0) the selected layer.
     ''' </summary>
     Private Sub Congela(Valore As Integer)
         Dim Livello As String = ListBox1.SelectedItem

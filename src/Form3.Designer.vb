@@ -2,7 +2,7 @@
 Partial Class Form3
     Inherits System.Windows.Forms.Form
 
-    'Form reimposta il metodo Dispose per pulire l'elenco dei componenti.
+    'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
@@ -14,12 +14,12 @@ Partial Class Form3
         End Try
     End Sub
 
-    'Richiesto da Progettazione Windows Form
+    'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
-    'Può essere modificata in Progettazione Windows Form.  
-    'Non modificarla mediante l'editor del codice.
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label()

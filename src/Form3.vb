@@ -1,9 +1,9 @@
 Public Class Form3
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Il nome del contorno chiuso fa la riga 7| (un "+" lo rende fabbricato), che si salva
-        ' con i punti nuovi; il disegno si ricarica dall'estratto salvato, così i lati nuovi hanno il
-        ' nome della particella come gli altri.
+        ' The name of the closed outline makes the 7| row (a "+" makes it a building), saved with
+        ' the new points; the drawing is reloaded from the saved extract, so the new sides carry the
+        ' parcel's name like the others.
         StringaPubblica = TextBox1.Text
         CalcolaPosizioneNomeParticella()
         SalvaModifiche()
@@ -14,7 +14,7 @@ Public Class Form3
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' Senza nome il contorno disegnato si scarta e il clic seguente ne comincia un altro.
+        ' Without a name the drawn outline is discarded and the next click starts another.
         NumeroAnteprimaContorno = 0
         Ridisegna2()
         Me.Close()

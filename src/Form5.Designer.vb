@@ -2,7 +2,7 @@
 Partial Class Form5
     Inherits System.Windows.Forms.Form
 
-    'Form reimposta il metodo Dispose per pulire l'elenco dei componenti.
+    'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
@@ -14,7 +14,7 @@ Partial Class Form5
         End Try
     End Sub
 
-    'Richiesto da Progettazione Windows Form
+    'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
     <System.Diagnostics.DebuggerStepThrough()> _

@@ -5,7 +5,7 @@ Public Class Form6
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Il punto indicato sul PNG (ClickRaster) va in Est/Nord battuti: il PNG si sposta con lui.
+        ' The point picked on the PNG (ClickRaster) goes to the typed East/North; the PNG follows.
         PosBitmapX = PosBitmapX + Val(TextBox1.Text) - PrimoPuntoX
         PosBitmapY = PosBitmapY + Val(TextBox2.Text) - PrimoPuntoY
         RigaInquadramento()

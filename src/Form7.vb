@@ -7,7 +7,7 @@ Public Class Form7
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' L'angolo in alto a sinistra del PNG dell'estratto, battuto a mano.
+        ' The top left corner of the extract's PNG, typed in by hand.
         PosBitmapX = Val(TextBox1.Text)
         PosBitmapY = Val(TextBox2.Text)
         RigaInquadramento()

@@ -6,7 +6,7 @@ Public Class Form8
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' La scala del PNG dell'estratto (unità per pixel), battuta a mano.
+        ' The extract's PNG scale (units per pixel), typed in by hand.
         ScalaImmagine = Val(TextBox1.Text)
         TempEstrattoScala = Replace(ScalaImmagine.ToString, ",", ".")
         Ridisegna2()

@@ -6,7 +6,7 @@ Public Class NomePunto
     End Sub
 
     Private Sub NomePunto_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' OK passa nome e descrizione al comando; chiudere in altro modo vale come Annulla.
+        ' OK passes name and description to the command; closing otherwise means Annulla.
         If Me.DialogResult = DialogResult.OK Then
             Configura.NuovoNomePunto = TextBox1.Text
             Configura.NuovaDescrizione = TextBox2.Text

@@ -1,7 +1,7 @@
 Public Class PlanimetrieGestione
 
     Private Sub PlanimetrieGestione_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' In ordine di PNG: RuotaAnti usa l'indice della lista come indice del raster.
+        ' In PNG order: RuotaAnti uses the list index as the raster index.
         ListBox1.Items.Clear()
         For I = 0 To RasterTot - 1
             ListBox1.Items.Add(IO.Path.GetFileNameWithoutExtension(PNG(I).PNGNome))

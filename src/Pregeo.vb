@@ -1,5 +1,5 @@
 ''' <summary>
-''' Stato e routine dei file Pregeo: libretto, estratto diviso per tipo di riga, modulistica PDF.
+''' State and routines of the Pregeo files: libretto, extract split by row type, PDF modulistica.
 ''' </summary>
 Module Pregeo
 
@@ -11,8 +11,8 @@ Module Pregeo
     Public PDF_TempLibretto As String
     Public PDF_Proposta As String
     Public PDF_CodiceEstratto As String
-    ''' <summary>Unità in cui è installato Pregeo (chiave DrivePregeoProg di App.config): i suoi
-    ''' estratti stanno in DrivePregeoProg &amp; "\pregeo\estratti".</summary>
+    ''' <summary>Drive where Pregeo is installed (key DrivePregeoProg in App.config): its
+    ''' extracts are in DrivePregeoProg &amp; "\pregeo\estratti".</summary>
     Public DrivePregeoProg As String = System.Configuration.ConfigurationManager.AppSettings("DrivePregeoProg")
     Public PregeoSiNo As Integer = If(IO.Directory.Exists(DrivePregeoProg & "\pregeo\estratti"), 1, 0)
     Public Prosigle As String
@@ -22,10 +22,10 @@ Module Pregeo
         Public Estratto7 As String = ""
         Public Estratto8 As String = ""
         Public EstrattoINQUADRAMENTO As String = ""
-        ''' <summary>Le altre righe: prima del primo punto o contorno (Testa) e dopo (Altro).</summary>
+        ''' <summary>Other rows: before the first point or outline (Testa) and after (Altro).</summary>
         Public EstrattoTesta As String = ""
         Public EstrattoAltro As String = ""
-        ''' <summary>"6|ESTRATTO DI MAPPA AGGIORNATO|" e tutto ciò che lo segue, com'è.</summary>
+        ''' <summary>"6|ESTRATTO DI MAPPA AGGIORNATO|" and everything after it, as is.</summary>
         Public EstrattoProposta As String = ""
     End Class
 
@@ -44,8 +44,8 @@ Module Pregeo
     End Structure
 
     ''' <summary>
-    ''' Divide LibrettoSplit.Estratto per tipo di riga, ognuna col suo vbCrLf: 7| contorni, 8| punti,
-    ''' la riga 6|INQUADRAMENTO|, le altre nel loro ordine; la proposta resta intera.
+    ''' Splits LibrettoSplit.Estratto by row type, each with its vbCrLf: 7| outlines, 8| points,
+    ''' the 6|INQUADRAMENTO| row, the others in their order; the proposal stays whole.
     ''' </summary>
     Public Sub EsplodiEstratto()
         Dim Righe() As String, Testo As String, i, Posizione As Integer
@@ -63,7 +63,7 @@ Module Pregeo
 
             Righe = Split(Testo, vbCrLf)
             For i = 0 To UBound(Righe)
-                ' Il vbCrLf finale lascia un ultimo elemento vuoto, che non è una riga.
+                ' The final vbCrLf leaves an empty last element, which is not a row.
                 If i = UBound(Righe) And Righe(i) = "" Then Exit For
                 If Left(Righe(i), 2) = "7|" Then
                     .Estratto7 &= Righe(i) & vbCrLf
@@ -82,8 +82,8 @@ Module Pregeo
     End Sub
 
     ''' <summary>
-    ''' Ricompone LibrettoSplit.Estratto: testa, punti, contorni, altre righe, INQUADRAMENTO per
-    ''' ultima (ImportaMappaPNG la cerca nell'ultima riga) e infine la proposta.
+    ''' Rebuilds LibrettoSplit.Estratto: header, points, outlines, other rows, INQUADRAMENTO
+    ''' last (ImportaMappaPNG looks for it in the last row) and then the proposal.
     ''' </summary>
     Public Sub ComponiEstratto()
         With LibrettoSplit
@@ -92,10 +92,10 @@ Module Pregeo
     End Sub
 
     ''' <summary>
-    ''' Dal testo della Modulistica PDF tiene solo le righe del libretto ("n|...|"): quelle prima di
-    ''' "6|ESTRATTO DI MAPPA|" vanno in PDF_TempLibretto, da lì in poi (estratto e proposta) in
-    ''' PDF_Proposta. Il codice dell'estratto è il secondo campo della sua riga 0|, la stessa che
-    ''' apre il suo EMP nella cartella degli estratti di Pregeo.
+    ''' Keeps only the libretto rows ("n|...|") of the Modulistica PDF text: those before
+    ''' "6|ESTRATTO DI MAPPA|" go to PDF_TempLibretto, from there on (extract and proposal) to
+    ''' PDF_Proposta. The extract's code is the second field of its 0| row, the same row that
+    ''' begins its EMP in the Pregeo extracts folder.
     ''' </summary>
     Public Sub EsplodiPDFPubblicoPregeo()
         Dim Riga As String, Sezione As Integer = 0

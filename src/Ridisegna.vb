@@ -1,21 +1,21 @@
 ''' <summary>
-''' Disegna la vista. Dal mondo allo schermo: X schermo = (X - CentroX) * Scala, Y schermo =
-''' (CentroY - Y) * Scala, perché CentroX/CentroY è il punto del mondo in alto a sinistra, la Y del
-''' mondo cresce verso l'alto e Scala è in pixel per unità.
+''' Draws the view. From world to screen: screen X = (X - CentroX) * Scala, screen Y =
+''' (CentroY - Y) * Scala, because CentroX/CentroY is the world point at the top left, world Y
+''' grows upward and Scala is in pixels per unit.
 ''' </summary>
 Module Ridisegna
 
     Private Centrato As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
 
     ''' <summary>
-    ''' Ridisegna tutto in una bitmap nuova delle dimensioni di Form1.PictureBox1 e libera la
-    ''' precedente: ingombro, raster, estratto, misurate, proposta, punti, entità non congelate,
-    ''' contorno in corso e Info Area, ciascuno secondo il suo interruttore S/N.
+    ''' Redraws everything into a new bitmap the size of Form1.PictureBox1 and frees the
+    ''' previous one: extent, rasters, extract, measured, proposal, points, unfrozen entities,
+    ''' outline in progress and Info Area, each by its own S/N switch.
     ''' </summary>
     Public Sub Ridisegna2()
         Dim Larga As Integer = Form1.PictureBox1.Width
         Dim Alta As Integer = Form1.PictureBox1.Height
-        ' Con la finestra ridotta a icona non c'è niente da disegnare.
+        ' With the window minimized there is nothing to draw.
         If Larga < 1 Or Alta < 1 Then Exit Sub
         Dim Vista As New Bitmap(Larga, Alta)
         Dim G As Graphics = Graphics.FromImage(Vista)
@@ -23,11 +23,11 @@ Module Ridisegna
         If AntiAliasing = 1 Then G.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         DimensioneShermo()
 
-        ' L'ingombro va sotto a tutto: spesso coincide col contorno del raster, che resta visibile.
+        ' The extent goes under all: it often matches the raster's outline, which stays visible.
         If IngombroDisegno = 1 Then
             G.DrawRectangle(myPenRossa, SX(Limitex1), SY(LimiteY2), CSng((Limitex2 - Limitex1) * Scala), CSng((LimiteY2 - LimiteY1) * Scala))
         End If
-        ' I raster pendono dal loro angolo in alto a sinistra.
+        ' Rasters hang from their top left corner.
         If MancaImmagine = 1 Then
             If MappaSino = 1 Then Raster(G, BitMap, PosBitmapX, PosBitmapY, ScalaImmagine)
             If ContornoMappa = 1 Then Riquadro(G, PennaMosaico, BitMap, PosBitmapX, PosBitmapY, ScalaImmagine)
@@ -80,7 +80,7 @@ Module Ridisegna
             Next
         End If
 
-        ' Le entità con Congela = -1 sono congelate e non si vedono.
+        ' Entities with Congela = -1 are frozen and not shown.
         For I = 0 To PuntoTot - 1
             If Punto(I).Congela <> -1 Then Croce(G, Punto(I).Nome, Punto(I).X1, Punto(I).Y1)
         Next
@@ -125,9 +125,9 @@ Module Ridisegna
     End Sub
 
     ''' <summary>
-    ''' Disegna solo la parte dell'immagine che cade nella vista (SchermoX1..SchermoY2 di
-    ''' DimensioneShermo), così a zoom forte non si ingrandisce tutta l'immagine. ScalaImg è in
-    ''' unità per pixel dell'immagine.
+    ''' Draws only the part of the image that falls in the view (SchermoX1..SchermoY2 from
+    ''' DimensioneShermo), so a high zoom does not enlarge the whole image. ScalaImg is in
+    ''' units per image pixel.
     ''' </summary>
     Private Sub Raster(G As Graphics, Immagine As Image, X As Double, Y As Double, ScalaImg As Double)
         Dim PX1 As Double = Math.Max(0, (SchermoX1 - X) / ScalaImg)

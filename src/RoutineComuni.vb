@@ -1,7 +1,7 @@
 Module RoutineComuni
 
     ''' <summary>
-    ''' La foto dello schermo intero va negli appunti.
+    ''' A full-screen shot goes to the clipboard.
     ''' </summary>
     Public Sub ScattaUnaFoto()
         Dim Foto As New Bitmap(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
@@ -13,9 +13,9 @@ Module RoutineComuni
     End Sub
 
     ''' <summary>
-    ''' FileRemoto salvato come PNG in FileLocale, col bianco trasparente. Il file nuovo si scrive
-    ''' attraverso IO, che sotto Mono trova la cartella anche con le barre di Windows; per leggere,
-    ''' GetFullPath le converte (GDI+ non lo fa).
+    ''' FileRemoto saved as PNG in FileLocale, with white made transparent. The new file is written
+    ''' through IO, which under Mono finds the folder even with Windows backslashes; for reading,
+    ''' GetFullPath converts them (GDI+ does not).
     ''' </summary>
     Public Sub MakeTrasparent()
         Dim Immagine As New Bitmap(IO.Path.GetFullPath(FileRemoto))
@@ -27,7 +27,7 @@ Module RoutineComuni
     End Sub
 
     ''' <summary>
-    ''' Salva il raster I, già senza cornice, sul suo file.
+    ''' Saves raster I, already without frame, to its file.
     ''' </summary>
     Public Sub SalvaImmagine_SC(I As Integer)
         Dim Uscita As IO.FileStream = IO.File.Create(PNG(I).PNGNome)

@@ -1,5 +1,5 @@
 Namespace My
-    ' Avvio: il compilatore fornisce My.Application; qui si indica solo la finestra principale.
+    ' Startup: the compiler provides My.Application; only the main form is set here.
     Partial Friend Class MyApplication
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.OK_GeoVisualizzaAnteprima.Form1
