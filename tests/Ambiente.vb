@@ -5,9 +5,9 @@ Imports System.Reflection
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Ogni prova gira sul filo dell'interfaccia, dove vive Form1 (istanza predefinita) come nel
-''' programma. Le finestre modali (MsgBox, InputBox, dialoghi dei file) ricevono le risposte messe
-''' in coda con Rispondi, che il timer del filo consegna alla finestra che si apre.
+''' Every test runs on the UI thread, where Form1 (default instance) lives as in the program.
+''' Modal windows (MsgBox, InputBox, file dialogs) get the answers queued with Rispondi, which the
+''' thread's timer hands to the window that opens.
 ''' </summary>
 Friend Module Ambiente
 
@@ -29,17 +29,17 @@ Friend Module Ambiente
         If Errore IsNot Nothing Then ExceptionDispatchInfo.Capture(Errore).Throw()
     End Sub
 
-    ''' <summary>Una risposta per finestra modale: un MsgBoxResult, un testo per InputBox o un
-    ''' percorso per i dialoghi dei file, un Action(Of Form) che compila e chiude una finestra del
-    ''' programma, Nothing per annullare.</summary>
+    ''' <summary>One answer per modal window: a MsgBoxResult, a text for InputBox or a path for
+    ''' the file dialogs, an Action(Of Form) that fills in and closes a program window, Nothing to
+    ''' cancel.</summary>
     Public Sub Rispondi(ParamArray Valori() As Object)
         For Each V In Valori
             Risposte.Enqueue(V)
         Next
     End Sub
 
-    ''' <summary>Una risposta che passa ad Annota il testo della finestra di messaggio (il titolo
-    ''' per le altre finestre) e la chiude con OK.</summary>
+    ''' <summary>An answer that passes Annota the message box's text (the title for other
+    ''' windows) and closes it with OK.</summary>
     Public Function LeggiMessaggio(Annota As Action(Of String)) As Action(Of Form)
         Return Sub(f)
                    Dim C = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -48,7 +48,7 @@ Friend Module Ambiente
                End Sub
     End Function
 
-    ''' <summary>Solleva l'evento protetto Nome (OnMouseDown, OnClick...) di C come farebbe l'utente.</summary>
+    ''' <summary>Raises C's protected event Nome (OnMouseDown, OnClick...) as the user would.</summary>
     Public Sub Evento(C As Control, Nome As String, Argomenti As EventArgs)
         GetType(Control).GetMethod(Nome, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {Argomenti})
     End Sub
@@ -67,7 +67,7 @@ Friend Module Ambiente
                                    Dim T As New System.Windows.Forms.Timer With {.Interval = 150}
                                    AddHandler T.Tick, AddressOf Consegna
                                    T.Start()
-                                   ' Form1 non si mostra: il suo Load leggerebbe la riga di comando del runner.
+                                   ' Form1 is not shown: its Load would read the runner's command line.
                                    OK_GeoVisualizzaAnteprima.My.MyProject.Forms.Form1.CreateControl()
                                    OK_GeoVisualizzaAnteprima.OK_Geo.CreaCartellaOK_Geo()
                                    Pronto.Set()

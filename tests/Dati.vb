@@ -1,6 +1,6 @@
 ''' <summary>
-''' Un estratto di prova scritto su disco: quattro punti di una particella, un fabbricato, una
-''' linea tratteggiata, le misurate e il suo PNG con la riga di INQUADRAMENTO.
+''' A test extract written to disk: four points of a parcel, a building, a dashed line, the
+''' measured lines and its PNG with the INQUADRAMENTO row.
 ''' </summary>
 Friend Module Dati
 
@@ -20,8 +20,8 @@ Friend Module Dati
         "6|DISTANZA|PF01|P3|50.000|" & vbCrLf &
         "6|INQUADRAMENTO|1040.000|1990.000|0.5|0|0|0|" & vbCrLf
 
-    ''' <summary>Scrive ESTRATTO.EMP e ESTRATTO.PNG (120 x 100 px) in una cartella nuova e rende il
-    ''' percorso dell'EMP.</summary>
+    ''' <summary>Writes ESTRATTO.EMP and ESTRATTO.PNG (120 x 100 px) to a new folder and returns
+    ''' the EMP's path.</summary>
     Public Function ScriviEstratto(Optional Testo As String = EMP_PROVA) As String
         Dim Cartella = Path.Combine(Path.GetTempPath(), "okgeo" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Cartella)

@@ -1,8 +1,8 @@
 
 ''' <summary>
-''' I comandi di disegno: si armano dal menu, ogni clic sinistro sul PictureBox passa da
-''' PictureBox1_MouseDown a EseguiClick. La vista è fissata a Scala 1 con l'angolo in alto a
-''' sinistra in (1900, 1100), così il pixel (X - 1900, 1100 - Y) è il punto (X, Y).
+''' The drawing commands: armed from the menu, each left click on the PictureBox goes through
+''' PictureBox1_MouseDown to EseguiClick. The view is fixed at Scala 1 with the top left corner
+''' at (1900, 1100), so pixel (X - 1900, 1100 - Y) is point (X, Y).
 ''' </summary>
 Public Class ProveComandi
 
@@ -23,7 +23,7 @@ Public Class ProveComandi
         Evento(Principale.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt((X - CentroX) * Scala), CInt((CentroY - Y) * Scala), 0))
     End Sub
 
-    ''' <summary>Risponde OK al prossimo MsgBox e ne conserva il testo in Letto.</summary>
+    ''' <summary>Answers OK to the next MsgBox and keeps its text in Letto.</summary>
     Private Function Leggi() As Action(Of Form)
         Return LeggiMessaggio(Sub(t) Letto = t)
     End Function
@@ -68,7 +68,7 @@ Public Class ProveComandi
                    Assert.Equal(8, PuntoNumero)
                    Clic(2042, 1001)
                    Assert.Equal(9, PuntoNumero)
-                   ' Il contorno aggancia con la stessa regola: entro 2 il punto esistente, oltre uno nuovo.
+                   ' The outline snaps by the same rule: within 2 the existing point, beyond it a new one.
                    Principale.ToolStripTextBox1.Text = "4"
                    Principale.DisegnaContornoToolStripMenuItem.PerformClick()
                    Clic(2001, 1001)
@@ -129,7 +129,7 @@ Public Class ProveComandi
                    Assert.True(Array.IndexOf(NParticella, "130", 0, NumeroParticelle) >= 0)
                    Assert.StartsWith("130 ", NomeLinea(NumeroLinee - 1))
                    Assert.Equal(0, NumeroAnteprimaContorno)
-                   ' Un "+" nel nome fa un fabbricato.
+                   ' A name with "+" is a building.
                    Dim Fabb = NumeroFabb
                    Contorno("+8", 2060, 1000, 2070, 1000, 2070, 1010, 2060, 1000)
                    Assert.Equal(Fabb + 3, NumeroFabb)
@@ -144,7 +144,7 @@ Public Class ProveComandi
                    Principale.ToolStripTextBox1.Text = "4"
                    Principale.DisegnaContornoToolStripMenuItem.PerformClick()
                    Contorno("130", 2040, 1000, 2060, 1000, 2060, 1030, 2040, 1030, 2040, 1000)
-                   ' Ripassare su un vertice che non è il primo non chiude.
+                   ' Revisiting any vertex but the first does not close.
                    Clic(2040, 1030) : Clic(2040, 1000) : Clic(2000, 1030) : Clic(2040, 1000)
                    Assert.Equal(4, NumeroAnteprimaContorno)
                    Assert.False(OK_GeoVisualizzaAnteprima.My.MyProject.Forms.Form3.Visible)
@@ -191,7 +191,7 @@ Public Class ProveComandi
                    Principale.AnnullaToolStripMenuItem.PerformClick()
                    Assert.Equal("Ciucco!", Letto)
                    Assert.Equal(0, SorryIndice)
-                   ' Una modifica dopo Annulla prende il posto dello stato annullato.
+                   ' An edit after Annulla takes the place of the undone state.
                    Clic(2020, 1060)
                    Assert.Equal(1, SorryIndice)
                    Assert.Contains("1060.000", Sorry(1))
@@ -279,7 +279,7 @@ Public Class ProveComandi
         Esegui(Sub()
                    Apri()
                    PuntoTot = 0
-                   ' Senza risposta il nome si annulla: nessun comando, il clic non aggiunge nulla.
+                   ' With no answer the name is cancelled: no command, the click adds nothing.
                    Principale.PuntoToolStripMenuItem3.PerformClick()
                    Clic(2020, 1050)
                    Assert.Equal(0, PuntoTot)

@@ -1,8 +1,8 @@
 Imports System.Net.Sockets
 
 ''' <summary>
-''' La finestra DALVOLIX contro i due servitori di prova su 127.0.0.1 (porte di tests/App.config):
-''' stubs/archivio/archivio.py su una copia della cartella dati e pyftpdlib sulla stessa copia.
+''' The DALVOLIX window against the two test servers on 127.0.0.1 (ports from tests/App.config):
+''' stubs/archivio/archivio.py on a copy of the data folder and pyftpdlib on the same copy.
 ''' </summary>
 Public Class ProveDalvolix
     Implements IDisposable
@@ -44,13 +44,13 @@ Public Class ProveDalvolix
         Next
     End Sub
 
-    ''' <summary>Un file del servitore web o dell'archivio locale, copia del PNG di prova.</summary>
+    ''' <summary>A file of the web server or of the local archive, a copy of the test PNG.</summary>
     Private Sub Metti(Dove As String, Nome As String)
         Directory.CreateDirectory(Dove)
         File.Copy(Path.Combine(Web, "PD", "PD_12345_F1_INTERO.PNG"), Path.Combine(Dove, Nome), True)
     End Sub
 
-    ''' <summary>Apre la finestra dal menu e sceglie la provincia PD.</summary>
+    ''' <summary>Opens the window via the menu and picks province PD.</summary>
     Private Function Apri() As DALVOLIX
         Principale.DALVOLIXWebArchiveToolStripMenuItem.PerformClick()
         Dim F = OK_GeoVisualizzaAnteprima.My.MyProject.Forms.DALVOLIX
@@ -58,12 +58,12 @@ Public Class ProveDalvolix
         Return F
     End Function
 
-    ''' <summary>Una risposta che annota il testo della finestra di messaggio e la chiude.</summary>
+    ''' <summary>An answer that notes the message box's text and closes it.</summary>
     Private Function Annota() As Action(Of Form)
         Return LeggiMessaggio(AddressOf Messaggi.Add)
     End Function
 
-    ''' <summary>Le voci di un elenco in ordine (l'elenco locale viene nell'ordine del disco).</summary>
+    ''' <summary>A list's items in order (the local list comes in disk order).</summary>
     Private Function Voci(L As ListBox) As String
         Return String.Join(",", L.Items.Cast(Of String).OrderBy(Function(V) V))
     End Function

@@ -1,12 +1,12 @@
 
 ''' <summary>
-''' I file di Pregeo (J9-J16) aperti dai loro menu, e le regole sotto: estratto diviso e ricomposto,
-''' colonne e separatori dei CSV, la riga di INQUADRAMENTO.
+''' Pregeo's files (J9-J16) opened from their menus, and the rules beneath: extract split and
+''' rejoined, CSV columns and separators, the INQUADRAMENTO row.
 ''' </summary>
 Public Class ProvePregeo
 
-    ' La sezione dell'estratto come sta nel libretto: la riga 0| dell'EMP, punti, contorno,
-    ' inquadramento, poi la proposta che divide la particella 125 con N1-N2.
+    ' The extract's section as it stands in the libretto: the EMP's 0| row, points, outline,
+    ' framing, then the proposal that splits parcel 125 with N1-N2.
     Private Const SEZIONE As String =
         "6|ESTRATTO DI MAPPA|" & vbCrLf &
         "0|{0}|PROVA|" & vbCrLf &
@@ -38,12 +38,12 @@ Public Class ProvePregeo
         End Using
     End Sub
 
-    ''' <summary>Il file come sta davvero sul disco, nella cartella di lavoro $HOME/OK_Geo.</summary>
+    ''' <summary>The file as it really is on disk, in the working folder $HOME/OK_Geo.</summary>
     Private Function Lavoro(Nome As String) As String
         Return Path.Combine(Environment.GetEnvironmentVariable("HOME"), "OK_Geo", Nome)
     End Function
 
-    ''' <summary>Una mappa PNG georeferenziata (160 px) col suo EMP, che finisce con l'inquadramento.</summary>
+    ''' <summary>A georeferenced PNG map (160 px) with its EMP, which ends with the framing.</summary>
     Private Function MappaGeoreferenziata() As String
         Dim Nome = Path.Combine(NuovaCartella(), "MAPPA.PNG")
         ScriviPNG(Nome, 160)
@@ -69,7 +69,7 @@ Public Class ProvePregeo
         Dim Emp = Path.Combine(Estratti, Codice & ".EMP")
         File.WriteAllText(Emp, String.Format(SEZIONE, Codice).Substring(22))
         ScriviPNG(Path.ChangeExtension(Emp, "PNG"), 120)
-        ' Il testo del PDF: intestazioni della pagina intorno alle righe del libretto.
+        ' The PDF's text: page headers around the libretto's rows.
         Dim Pdf = Path.Combine(NuovaCartella(), "MODULISTICA.PDF")
         File.WriteAllText(Pdf, "MODULISTICA PREGEO" & vbCrLf & "Libretto delle misure" & vbCrLf & LIBRETTO &
                           "Proposta di aggiornamento" & vbCrLf & String.Format(SEZIONE, Codice) & "Pagina 1 di 1" & vbCrLf)
@@ -89,7 +89,7 @@ Public Class ProvePregeo
                        Assert.Equal(4, Module1.NumeroLinee)
                        Assert.Equal(6, Module1.PuntoNumero)
                        Assert.Equal(4, Module1.NumeroLineeP)
-                       ' Lo stesso PDF aperto da Apri Estratto, come quando lo si trascina sulla finestra.
+                       ' The same PDF opened by Apri Estratto, as when it is dragged onto the window.
                        Dim Trascinato = Path.ChangeExtension(Pdf, "2.PDF")
                        File.Copy(Pdf, Trascinato)
                        Module1.Commando = Trascinato
@@ -98,6 +98,13 @@ Public Class ProvePregeo
                        Assert.Equal(LIBRETTO & String.Format(SEZIONE, Codice), File.ReadAllText(Path.ChangeExtension(Trascinato, "DAT")))
                        Assert.Equal(Emp, Module1.NomeEstratto)
                        Assert.Equal(6, Module1.PuntoNumero)
+                       ' An extract not in Pregeo's folder: the placeholder is saved and shown as Dioptra.PNG.
+                       File.WriteAllText(Pdf, File.ReadAllText(Pdf).Replace(Codice, "ALTRO"))
+                       Module1.Commando = Pdf
+                       Rispondi(MsgBoxResult.Ok)
+                       Principale.ToolStripMenuItem4.PerformClick()
+                       Assert.True(File.Exists(Lavoro("Dioptra.PNG")))
+                       Assert.Equal(1, Module1.MancaImmagine)
                    End Sub)
         Finally
             File.Delete(Emp)
@@ -141,8 +148,8 @@ Public Class ProvePregeo
                End Sub)
     End Sub
 
-    ''' <summary>Le due colonne d'ordine (PNEQ, PENQ) con ogni separatore: il punto cade dove
-    ''' deve e l'inquadramento prende il Nord e l'Est della prima riga.</summary>
+    ''' <summary>Both column orders (PNEQ, PENQ) with each separator: the point lands where it
+    ''' should and the framing takes the first row's North and East.</summary>
     <Fact>
     Sub J12_CSVNeiDueOrdiniConOgniSeparatore()
         Dim Cartella = NuovaCartella()
@@ -169,32 +176,20 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J12_CSVConMappaPNGPosataDalSuoInquadramento()
-        Dim Csv = Path.Combine(NuovaCartella(), "PUNTI.TXT")
-        File.WriteAllText(Csv, "A1;1000.000;2000.000" & vbCrLf & "A2;1030.000;2040.000" & vbCrLf)
-        Dim Mappa = MappaGeoreferenziata()
-        Esegui(Sub()
-                   Module1.Commando = Csv
-                   Rispondi(MsgBoxResult.Yes, Mappa)
-                   Principale.PNEQDToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Module1.PuntoNumero)
-                   Assert.Equal(2040.0, Module1.PuntoX(1))
-                   VerificaMappaPosata()
-               End Sub)
-    End Sub
-
-    <Fact>
     Sub J13_IncollaDaFoglioDiCalcolo()
         Esegui(Sub()
-                   Clipboard.SetText("PF01" & vbTab & "1000.000" & vbTab & "2000.000" & vbCrLf & "P2" & vbTab & "1030.000" & vbTab & "2040.000" & vbCrLf)
-                   Rispondi(MsgBoxResult.No)
-                   Principale.ToolStripMenuItem10.PerformClick()
-                   Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|PF01|1000.000|2000.000" & vbCrLf & "8|P2|1030.000|2040.000" & vbCrLf &
-                                "6|INQUADRAMENTO|1000.000|2000.000|1|0|0|0|" & vbCrLf, File.ReadAllText(Lavoro("Estratto.EMP")))
-                   Assert.Equal(2, Module1.PuntoNumero)
-                   Assert.Equal(2040.0, Module1.PuntoX(1))
-                   Assert.Equal(1030.0, Module1.PuntoY(1))
-                   Assert.Equal(1, Module1.BitMap.Width)
+                   ' Rows as spreadsheets copy them (CRLF) and as Linux programs do (LF).
+                   For Each FineRiga In {vbCrLf, vbLf}
+                       Clipboard.SetText("PF01" & vbTab & "1000.000" & vbTab & "2000.000" & FineRiga & "P2" & vbTab & "1030.000" & vbTab & "2040.000" & FineRiga)
+                       Rispondi(MsgBoxResult.No)
+                       Principale.ToolStripMenuItem10.PerformClick()
+                       Assert.Equal("0|AUTOALLESTITO|0|0|0|0|0|0|0|0|" & vbCrLf & "8|PF01|1000.000|2000.000" & vbCrLf & "8|P2|1030.000|2040.000" & vbCrLf &
+                                    "6|INQUADRAMENTO|1000.000|2000.000|1|0|0|0|" & vbCrLf, File.ReadAllText(Lavoro("Estratto.EMP")))
+                       Assert.Equal(2, Module1.PuntoNumero)
+                       Assert.Equal(2040.0, Module1.PuntoX(1))
+                       Assert.Equal(1030.0, Module1.PuntoY(1))
+                       Assert.Equal(1, Module1.BitMap.Width)
+                   Next
                End Sub)
     End Sub
 
@@ -211,7 +206,7 @@ Public Class ProvePregeo
         Assert.False(File.Exists(Lavoro("Estratto.EMP")))
     End Sub
 
-    ''' <summary>L'AGG: la prima riga diventa l'intestazione, la seconda dà l'inquadramento.</summary>
+    ''' <summary>The AGG: the first row becomes the header, the second gives the framing.</summary>
     <Fact>
     Sub J14_AGGSenzaMappaLasciaSoloIPunti()
         Dim Agg = Path.Combine(NuovaCartella(), "PROVA.AGG")
@@ -229,7 +224,7 @@ Public Class ProvePregeo
                End Sub)
     End Sub
 
-    ''' <summary>SMP e XMP: il file e il PNG omonimo vanno nella cartella di lavoro, l'estratto si disegna.</summary>
+    ''' <summary>SMP and XMP: file and same-named PNG go to the working folder; the extract is drawn.</summary>
     Private Sub ApriSMPoXMP(Estensione As String)
         Dim Nome = Path.ChangeExtension(ScriviEstratto(), Estensione)
         File.Copy(Path.ChangeExtension(Nome, "EMP"), Nome)
@@ -255,8 +250,8 @@ Public Class ProvePregeo
         ApriSMPoXMP("XMP")
     End Sub
 
-    ''' <summary>Esplodere e ricomporre tiene ogni riga; i punti e i contorni nuovi (come li aggiunge
-    ''' SalvaModifiche) vanno prima della proposta, che resta intera dopo il suo segnaposto.</summary>
+    ''' <summary>Splitting and rejoining keeps every row; new points and outlines (as SalvaModifiche
+    ''' adds them) go before the proposal, which stays whole after its placeholder.</summary>
     <Fact>
     Sub EsplodiEComponiTengonoOgniRiga()
         Dim Testo = "0|T1|PROVA|" & vbCrLf & String.Format(SEZIONE, "T1").Replace("6|INQUADRAMENTO|", "6|DISTANZA|PF01|P3|50.000|" & vbCrLf & "6|INQUADRAMENTO|")

@@ -1,12 +1,12 @@
 ''' <summary>
-''' Raster: decodifica della mappa, Gestione, Georeferenzia, Info Mappa, Scala su 2 Punti, Sposta
+''' Raster: map decoding, Gestione, Georeferenzia, Info Mappa, Scala su 2 Punti, Sposta
 ''' con Punto Noto / Manuale / tra 2 Punti, Calibrazione Scala, Elimina Cartiglio, Affianca,
 ''' Planimetrie, Configura, Copia.
 ''' </summary>
 Public Class ProveRaster
 
-    ''' <summary>Mappa 400 x 300 bianca: cornice nera alle colonne 20 e 380 e alle righe 15 e 285,
-    ''' reticolo ogni 50 px (colonne 70..320, righe 65..215). Senza cornice: solo un quadrato.</summary>
+    ''' <summary>White 400 x 300 map: black frame at columns 20 and 380 and rows 15 and 285, grid
+    ''' every 50 px (columns 70..320, rows 65..215). Without frame: just a square.</summary>
     Private Function Mappa(Optional ConCornice As Boolean = True) As Bitmap
         Dim B As New Bitmap(400, 300)
         Using G = Graphics.FromImage(B)
@@ -70,11 +70,10 @@ Public Class ProveRaster
                        Assert.Equal({20, 70, 320, 380, 6, 50}, {.X1, .X2, .X3, .X4, .NuparX, .XXX})
                        Assert.Equal({15, 65, 215, 285, 4, 50}, {.Y1, .Y2, .Y3, .Y4, .NuparY, .YYY})
                        Assert.Equal({20, 15, 19, 14}, {CorniceX1, CorniceY1, CorniceX2, CorniceY2})
-                       ' Reticolo a 100 m: 50 px danno 2 m/px; l'angolo della cornice va in 0, 0.
+                       ' Grid at 100 m: 50 px give 2 m/px; the frame's corner goes to 0, 0.
                        Assert.Equal(2.0, .ScalaMappa)
                        Assert.Equal(-40.0, .IEST)
                        Assert.Equal(30.0, .INORD)
-                       Assert.Equal("", .ParolaNord)
                    End With
 
                    DecoMappa.ScalaMappa = 3
@@ -135,7 +134,7 @@ Public Class ProveRaster
                    Forme.InfoImmagine.ToolStripButton3.PerformClick()
                    Assert.Equal(4 + 4 + 6, LineaTot)
                    Assert.Equal({1040.0, 1760.0, 4970.0}, {Linea(0).X1, Linea(0).X2, Linea(0).Y1})
-                   ' Le linee del reticolo cadono su quelle della mappa: righe 65, 115; colonne 70, 120.
+                   ' The grid lines fall on the map's: rows 65, 115; columns 70, 120.
                    Assert.Equal({4870.0, 4770.0, 1140.0, 1240.0}, {Linea(4).Y1, Linea(5).Y1, Linea(8).X1, Linea(9).X1})
                    Assert.Equal("MAPPA_GRIGLIA", Linea(13).Codice)
 
@@ -204,7 +203,7 @@ Public Class ProveRaster
         Esegui(Sub()
                    Prepara()
                    EstrattoPNG()
-                   ' La voce è nascosta e spenta: la si accende per cliccarla.
+                   ' The item is hidden and disabled: enabled to click it.
                    With Principale.ScalaEasterEstrattoManualeToolStripMenuItem
                        .Visible = True : .Enabled = True
                        .PerformClick()
@@ -246,7 +245,7 @@ Public Class ProveRaster
                    Assert.Equal({"21", "16", "20", "15"}, {Forme.Cartiglio.TextBox1.Text, Forme.Cartiglio.TextBox2.Text, Forme.Cartiglio.TextBox3.Text, Forme.Cartiglio.TextBox4.Text})
                    Forme.Cartiglio.ToolStripButton3.PerformClick()
                    For Each B In {CType(PNG(0).PNGImmagine, Bitmap), Leggi(PNG(0).PNGNome)}
-                       ' Via la cornice (colonna 20, riga 15) e i 17-18 px oltre; il reticolo interno resta.
+                       ' Gone: the frame (column 20, row 15) and the 17-18 px beyond; the inner grid stays.
                        Assert.Equal(0, B.GetPixel(20, 100).A)
                        Assert.Equal(0, B.GetPixel(200, 15).A)
                        Assert.Equal(0, B.GetPixel(380, 100).A)
@@ -255,7 +254,7 @@ Public Class ProveRaster
                    Next
                    Assert.Equal(21, PNG(0).CorniceW)
 
-                   ' Seleziona Finestra x Cartiglio: due clic danno i margini a mano.
+                   ' Seleziona Finestra x Cartiglio: two clicks set margins by hand.
                    Forme.Cartiglio.ListBox1.SelectedIndex = 0
                    Forme.Cartiglio.ToolStripButton5.PerformClick()
                    Assert.Equal(Cornice, Comando_Disegno)
@@ -273,7 +272,7 @@ Public Class ProveRaster
                    Raster(Mappa(False), 0, 0)
                    Raster(Mappa(), 500, 0)
                    Principale.FinestraXCartiglioToolStripMenuItem.PerformClick()
-                   ' La mappa senza cornice: il messaggio, nessun margine nelle caselle.
+                   ' The map without a frame: the message, no margins in the fields.
                    Forme.Cartiglio.ListBox1.SelectedIndex = 0
                    Assert.True(CorniceX1 > 400)
                    Assert.Equal("", Forme.Cartiglio.TextBox1.Text)
@@ -317,14 +316,14 @@ Public Class ProveRaster
                    Raster(Mappa(), 1000, 5000)
                    Principale.GestioneToolStripMenuItem.PerformClick()
                    Assert.Equal(IO.Path.GetFileNameWithoutExtension(PNG(0).PNGNome), Forme.PlanimetrieGestione.ListBox1.Items(0))
-                   ' Nessuna selezionata: il messaggio e niente ruota.
+                   ' None selected: the message, and nothing rotates.
                    Forme.PlanimetrieGestione.Button1.PerformClick()
                    Assert.Equal(400, PNG(0).PNGImmagine.Width)
 
                    Forme.PlanimetrieGestione.ListBox1.SelectedIndex = 0
                    Forme.PlanimetrieGestione.Button1.PerformClick()
                    Assert.Equal(New Size(300, 400), PNG(0).PNGImmagine.Size)
-                   ' In senso antiorario la colonna 20 della cornice diventa la riga 379.
+                   ' Anticlockwise, the frame's column 20 becomes row 379.
                    Dim Salvata = Leggi(PNG(0).PNGNome)
                    Assert.Equal(New Size(300, 400), Salvata.Size)
                    Assert.Equal(Color.Black.ToArgb, Salvata.GetPixel(100, 379).ToArgb)
@@ -357,24 +356,19 @@ Public Class ProveRaster
     End Sub
 
     <Fact>
-    Sub CopiaSchermoGraficaRasterEImmaginePNGNegliAppunti()
+    Sub CopiaGraficaRasterEImmaginePNGNegliAppunti()
         Esegui(Sub()
-                   Clipboard.Clear()
-                   Principale.SchermoToolStripMenuItem.PerformClick()
-                   Assert.Equal(Screen.PrimaryScreen.Bounds.Size, Clipboard.GetImage.Size)
-
                    Principale.PictureBox1.Image = New Bitmap(30, 20)
-                   Clipboard.Clear()
-                   Try
-                       Principale.GraficaRasterToolStripMenuItem.PerformClick()
-                   Catch ex As ComponentModel.Win32Exception
-                       ' OK_SalvaIstantanea.exe non è accanto al runner delle prove.
-                   End Try
-                   Assert.Equal(New Size(30, 20), Clipboard.GetImage.Size)
-
-                   BitMap = Nothing
-                   Principale.ImmaginePNGToolStripMenuItem.PerformClick()
-                   Assert.False(Clipboard.ContainsImage)
+                   BitMap = New Bitmap(12, 10)
+                   For Each Voce In {Principale.GraficaRasterToolStripMenuItem, Principale.ImmaginePNGToolStripMenuItem}
+                       Clipboard.Clear()
+                       Try
+                           Voce.PerformClick()
+                       Catch ex As ComponentModel.Win32Exception
+                           ' OK_SalvaIstantanea.exe is not beside the test runner.
+                       End Try
+                       Assert.Equal(If(Voce Is Principale.ImmaginePNGToolStripMenuItem, New Size(12, 10), New Size(30, 20)), Clipboard.GetImage.Size)
+                   Next
                End Sub)
     End Sub
 

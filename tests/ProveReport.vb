@@ -1,14 +1,14 @@
 Imports System.Threading
 
 ''' <summary>
-''' I report di Info: il testo va in OK_Geo\TEMP (e negli appunti dove il codice lo mette) e si apre
-''' nel sostituto di Notepad, che scrive in NOTEPAD_LOG il file che mostra. Poi il collegamento sul
-''' Desktop.
+''' The Info reports: the text goes to OK_Geo\TEMP (and to the clipboard where the code puts it) and
+''' opens in the Notepad stand-in, which writes to NOTEPAD_LOG the file it shows. Then the Desktop
+''' shortcut.
 ''' </summary>
 Public Class ProveReport
 
-    ' Particelle 125 e 126 con il confine comune P3-P9-P4 (due lati, percorsi in versi opposti);
-    ' la 127 tocca la 126 solo nel punto P5. Q1 dista 9 cm da PF01, Q2 11 cm da P8.
+    ' Parcels 125 and 126 share the border P3-P9-P4 (two sides, run in opposite directions); 127
+    ' touches 126 only at point P5. Q1 is 9 cm from PF01, Q2 11 cm from P8.
     Const EMP_ADIACENTI As String =
         "8|PF01|1000.000|2000.000|101|" & vbCrLf &
         "8|P2|1000.000|2040.000|1|" & vbCrLf &
@@ -31,7 +31,7 @@ Public Class ProveReport
         Environment.SetEnvironmentVariable("NOTEPAD_LOG", Traccia)
     End Sub
 
-    ''' <summary>Il file su cui si è aperto il sostituto di Notepad, atteso fino a 10 s.</summary>
+    ''' <summary>The file the Notepad stand-in opened, waited for up to 10 s.</summary>
     Private Function Aperto() As String
         For I = 1 To 100
             If File.ReadAllText(Traccia) <> "" Then Exit For
@@ -142,7 +142,7 @@ Public Class ProveReport
 
     <Fact>
     Sub AggiungimiAlDesktopScriveIlCollegamentoAlProgramma()
-        ' Sotto Mono il Desktop è $HOME/Desktop, che in una cartella utente nuova non c'è ancora.
+        ' Under Mono the Desktop is $HOME/Desktop, which a new user folder does not have yet.
         Dim Desktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         Directory.CreateDirectory(Desktop)
         Dim Programma As String = Nothing

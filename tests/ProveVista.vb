@@ -1,9 +1,9 @@
 
 ''' <summary>
-''' La vista (Ridisegna2) e i lavori J1-J8. Il riquadro è fissato a 400 x 300 px: Zoom Tutto porta
-''' l'estratto di prova (PNG da X 1990..2050, Y 990..1040, più l'unità che CalcolaLimitiDisegno
-''' aggiunge in alto) a Scala 100/17 con CentroX 1986 e CentroY 1041, cioè X schermo =
-''' (X - 1986) * 100 / 17 e Y schermo = (1041 - Y) * 100 / 17.
+''' The view (Ridisegna2) and jobs J1-J8. The box is fixed at 400 x 300 px: Zoom Tutto brings the
+''' test extract (PNG from X 1990..2050, Y 990..1040, plus the unit CalcolaLimitiDisegno adds at
+''' the top) to Scala 100/17 with CentroX 1986 and CentroY 1041, i.e. screen X =
+''' (X - 1986) * 100 / 17 and screen Y = (1041 - Y) * 100 / 17.
 ''' </summary>
 Public Class ProveVista
 
@@ -15,7 +15,7 @@ Public Class ProveVista
         Pregeo.ListaGaussx.Clear() : Pregeo.ListaGaussy.Clear()
         AntiAliasing = -1 : MappaSino = 1 : EstrattoSiNo = 1 : MisurateSiNo = 1 : PropostaSiNo = -1
         MostraNomeProposta = 0 : ContornoMappa = 1 : IngombroDisegno = 1 : Configura.PuntiSiNo = 0
-        ' Sotto Mono il pannello di destra lascia al riquadro larghezza 0: qui ha una misura fissa.
+        ' Under Mono the right panel leaves the box 0 wide: here it has a fixed size.
         Principale.PictureBox1.Dock = DockStyle.None
         Principale.PictureBox1.Size = New Size(400, 300)
         Dim Nome = ScriviEstratto(Testo)
@@ -24,7 +24,7 @@ Public Class ProveVista
         Return Nome
     End Function
 
-    ''' <summary>Vero se nel quadrato di lato 2 R + 1 attorno a (X, Y) c'è un pixel esattamente del colore C.</summary>
+    ''' <summary>True if the square of side 2 R + 1 around (X, Y) holds a pixel of exactly colour C.</summary>
     Private Function Vicino(X As Integer, Y As Integer, C As Color, Optional R As Integer = 2) As Boolean
         Dim B = CType(Principale.PictureBox1.Image, Bitmap)
         For I = X - R To X + R
@@ -51,12 +51,12 @@ Public Class ProveVista
                    Principale.ToolStripMenuItem2.PerformClick()
                    Assert.Equal(Nome, Principale.Text)
                    Assert.Equal(New Size(400, 300), Principale.PictureBox1.Image.Size)
-                   Assert.True(Vicino(200, 241, Color.Green))          ' lato PF01-P2
-                   Assert.True(Vicino(170, 182, Color.Magenta))        ' lato F1-F2 del fabbricato
-                   Assert.True(Vicino(120, 213, Color.DarkBlue))       ' misurata PF01-P3
-                   Assert.True(Vicino(200, 150, Color.Red, 8))         ' nome "125"
-                   Assert.True(CType(Principale.PictureBox1.Image, Bitmap).GetPixel(54, 100).R < 64)  ' riquadro nero del PNG
-                   ' La finestra annullata lascia l'estratto e la vista come erano.
+                   Assert.True(Vicino(200, 241, Color.Green))          ' side PF01-P2
+                   Assert.True(Vicino(170, 182, Color.Magenta))        ' building side F1-F2
+                   Assert.True(Vicino(120, 213, Color.DarkBlue))       ' measured line PF01-P3
+                   Assert.True(Vicino(200, 150, Color.Red, 8))         ' name "125"
+                   Assert.True(CType(Principale.PictureBox1.Image, Bitmap).GetPixel(54, 100).R < 64)  ' PNG's black box
+                   ' The cancelled dialog leaves the extract and view as they were.
                    Dim Prima = Impronta()
                    Principale.ToolStripMenuItem2.PerformClick()
                    Assert.Equal(Nome, Principale.Text)
@@ -80,7 +80,7 @@ Public Class ProveVista
                        Principale.ToolStripMenuItem2.PerformClick()
                        Assert.Equal(1, MancaImmagine)
                        Assert.Equal(0, NumeroLinee)
-                       ' Il riquadro nero del PNG (10 px dentro il bordo) è nella vista adattata.
+                       ' The PNG's black box (10 px inside the edge) is in the fitted view.
                        Dim Scuri = 0
                        Dim B = CType(Principale.PictureBox1.Image, Bitmap)
                        For X = 0 To 399
@@ -116,9 +116,9 @@ Public Class ProveVista
                    Principale.ToolStripMenuItem22.PerformClick()
                    Assert.Equal(3, PuntoTot)
                    Assert.Equal(1, LineaTot)
-                   ' Zoom Tutto sui due vertici: Scala 10, (2000, 1030) in alto a sinistra.
-                   Assert.True(Vicino(200, 150, Color.Black))          ' la linea
-                   Assert.True(Vicino(100, 100, Color.Black))          ' la croce di T3
+                   ' Zoom Tutto on the two vertices: Scala 10, (2000, 1030) at top left.
+                   Assert.True(Vicino(200, 150, Color.Black))          ' the line
+                   Assert.True(Vicino(100, 100, Color.Black))          ' T3's cross
                    Linea(0).Congela = -1
                    Punto(2).Congela = -1
                    Ridisegna2()
@@ -132,7 +132,7 @@ Public Class ProveVista
     Sub ZoomSpostamentiETuttoDaMenuEPulsanti()
         Esegui(Sub()
                    Apri()
-                   ' Lo Zoom tiene fermo il punto al centro; ogni passo vale 1/FattoreDiZoom.
+                   ' Zoom holds the centre point still; each step is 1/FattoreDiZoom.
                    Dim S = Scala, MX = CentroX + 200 / Scala, MY = CentroY - 150 / Scala
                    Principale.ToolStripButton1.PerformClick()
                    Principale.ZoomToolStripMenuItem1.PerformClick()
@@ -150,7 +150,7 @@ Public Class ProveVista
                    Principale.ToolStripButton7.PerformClick()
                    Assert.Equal(X, CentroX, 6)
                    Assert.Equal(Y, CentroY, 6)
-                   ' Raster porta il PNG (60 x 50) a riempire il riquadro, Tutto riporta l'ingombro.
+                   ' Raster makes the PNG (60 x 50) fill the box, Tutto brings back the extent.
                    Principale.RasterToolStripMenuItem.PerformClick()
                    Assert.Equal(6, Scala, 6)
                    Principale.ToolStripButton3.PerformClick()
@@ -196,13 +196,13 @@ Public Class ProveVista
     Sub RotellaTrascinamentoBarraDiStatoETastiera()
         Esegui(Sub()
                    Apri()
-                   ' La rotella ingrandisce attorno al cursore.
+                   ' The wheel zooms in around the cursor.
                    Dim X = CentroX + 100 / Scala, Y = CentroY - 50 / Scala, S = Scala
                    Evento(Principale.PictureBox1, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 50, 120))
                    Assert.True(Scala > S)
                    Assert.Equal(X, CentroX + 100 / Scala, 6)
                    Assert.Equal(Y, CentroY - 50 / Scala, 6)
-                   ' Il tasto destro trascina la vista: il punto preso resta sotto il cursore.
+                   ' Right button drags the view: the grabbed point stays under the cursor.
                    Evento(Principale.PictureBox1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 100, 50, 0))
                    Evento(Principale.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Right, 0, 130, 80, 0))
                    Assert.Equal(X, CentroX + 130 / Scala, 6)
@@ -210,7 +210,7 @@ Public Class ProveVista
                    Evento(Principale.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 130, 80, 0))
                    Assert.Equal("E " & Replace(Format(X, "0.000"), ",", "."), Principale.ToolStripStatusLabel1.Text)
                    Assert.Equal("N " & Replace(Format(Y, "0.000"), ",", "."), Principale.ToolStripStatusLabel2.Text)
-                   ' Tastierino: 8 su come la freccia, 5 Zoom Tutto, 0 sul PNG; E spegne l'estratto.
+                   ' Keypad: 8 up like the arrow, 5 Zoom Tutto, 0 on the PNG; E hides the extract.
                    Dim Cy = CentroY
                    Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.NumPad8))
                    Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.Down))
@@ -222,13 +222,13 @@ Public Class ProveVista
                    Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.NumPad5))
                    Evento(Principale, "OnKeyDown", New KeyEventArgs(Keys.E))
                    Assert.False(Vicino(200, 241, Color.Green))
-                   ' Il ridimensionamento ridisegna alla nuova misura.
+                   ' Resizing redraws at the new size.
                    Principale.PictureBox1.Size = New Size(300, 200)
                    Assert.Equal(New Size(300, 200), Principale.PictureBox1.Image.Size)
                End Sub)
     End Sub
 
-    ''' <summary>Il pulsante B cambia il pixel (X, Y) di colore C: C c'era (Prima) e sparisce, o viceversa; un secondo clic lo rimette.</summary>
+    ''' <summary>Button B flips pixel (X, Y) of colour C: C was there (Prima) and goes, or the reverse; a second click restores it.</summary>
     Private Sub Cambia(B As ToolStripButton, X As Integer, Y As Integer, C As Color, Prima As Boolean, Optional R As Integer = 2)
         Assert.Equal(Prima, Vicino(X, Y, C, R))
         B.PerformClick()
@@ -244,23 +244,23 @@ Public Class ProveVista
                    Configura.PuntiSiNo = 1
                    Ridisegna2()
                    With Principale
-                       Cambia(.ToolStripButton35, 82, 244, Color.Black, True)       ' croce del punto PF01
-                       Cambia(.ToolStripButton37, 200, 241, Color.Green, True)      ' particelle
-                       Cambia(.ToolStripButton37, 200, 150, Color.Red, True, 8)     ' nomi delle particelle
-                       Cambia(.ToolStripButton38, 120, 213, Color.DarkBlue, True)   ' misurate
-                       Cambia(.ToolStripButton39, 260, 153, Color.DarkTurquoise, False)  ' proposta
-                       Cambia(.ToolStripButton40, 50, 153, Color.Magenta, False)    ' aree della proposta
-                       Cambia(.ToolStripButton42, 24, 100, Color.Orange, True)      ' contorno del PNG
-                       Cambia(.ToolStripButton22, 23, 100, Color.Red, True)         ' ingombro
+                       Cambia(.ToolStripButton35, 82, 244, Color.Black, True)       ' cross of point PF01
+                       Cambia(.ToolStripButton37, 200, 241, Color.Green, True)      ' parcels
+                       Cambia(.ToolStripButton37, 200, 150, Color.Red, True, 8)     ' parcel names
+                       Cambia(.ToolStripButton38, 120, 213, Color.DarkBlue, True)   ' measured lines
+                       Cambia(.ToolStripButton39, 260, 153, Color.DarkTurquoise, False)  ' proposal
+                       Cambia(.ToolStripButton40, 50, 153, Color.Magenta, False)    ' proposal areas
+                       Cambia(.ToolStripButton42, 24, 100, Color.Orange, True)      ' PNG outline
+                       Cambia(.ToolStripButton22, 23, 100, Color.Red, True)         ' extent
                        Dim Prima = CType(.PictureBox1.Image, Bitmap).GetPixel(54, 100)
-                       .ToolStripButton36.PerformClick()                             ' il PNG sparisce
+                       .ToolStripButton36.PerformClick()                             ' PNG vanishes
                        Assert.Equal(0, CType(.PictureBox1.Image, Bitmap).GetPixel(54, 100).A)
                        .ToolStripButton36.PerformClick()
                        Assert.Equal(Prima, CType(.PictureBox1.Image, Bitmap).GetPixel(54, 100))
                        Dim Impronta1 = Impronta()
                        .ToolStripButton41.PerformClick()                             ' antialiasing
                        Assert.NotEqual(Impronta1, Impronta())
-                       ' Intorno +, Intorno -, x1.1 e x0.9 passano dalla casella di testo.
+                       ' Intorno +, Intorno -, x1.1 and x0.9 go through the text box.
                        .ToolStripTextBox1.Text = "20"
                        Assert.Equal(20, Intorno)
                        .ToolStripButton43.PerformClick()
@@ -282,7 +282,7 @@ Public Class ProveVista
                    Ridisegna2()
                    Assert.True(Vicino(170, 182, Color.Tomato))
                    Assert.True(Vicino(200, 35, Color.Crimson))
-                   ' Un raster caricato: il contorno arancio sempre, il riquadro rosso se selezionato.
+                   ' A loaded raster: the orange outline always, the red box when selected.
                    PNG(0).PNGImmagine = New Bitmap(50, 50)
                    PNG(0).XPNG = 2010 : PNG(0).YPNG = 1030 : PNG(0).ScalaPNG = 0.2
                    RasterTot = 1
@@ -309,10 +309,45 @@ Public Class ProveVista
     End Sub
 
     <Fact>
+    Sub UnNuovoEstrattoNonTieneNullaDelPrecedente()
+        Dim Testo As String = Nothing
+        Esegui(Sub()
+                   ' The PNG of the first extract moved with Sposta Manuale; a second one, without PNG, saved as it is.
+                   Apri()
+                   Principale.InquadramentoRasterEstrattoManualeToolStripMenuItem.PerformClick()
+                   With OK_GeoVisualizzaAnteprima.My.MyProject.Forms.Form7
+                       .TextBox1.Text = "1234.5" : .TextBox2.Text = "6789.25"
+                       .Button1.PerformClick()
+                       .Close()
+                   End With
+                   Dim Nome = ScriviEstratto()
+                   File.Delete(Path.ChangeExtension(Nome, "PNG"))
+                   Module1.Commando = Nome
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Principale.SalvaModificheToolStripMenuItem.PerformClick()
+                   Assert.Contains("6|INQUADRAMENTO|1040.000|1990.000|0.5|0|0|0|", File.ReadAllText(Nome))
+                   Rispondi(LeggiMessaggio(Sub(t) Testo = t))
+                   Principale.ImmaginePNGToolStripMenuItem.PerformClick()
+                   Assert.Equal("Estratto PNG non presente!", Testo)
+                   ' An impianto opened next: its copy holds none of the extract's rows.
+                   Dim Jpg = Path.ChangeExtension(ScriviEstratto(), "JPG")
+                   Using B As New Bitmap(Path.ChangeExtension(Jpg, "PNG"))
+                       B.Save(Jpg, Imaging.ImageFormat.Jpeg)
+                   End Using
+                   Module1.Commando = Jpg
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Dim Copia = Path.ChangeExtension(Jpg, "COPIA.EMP")
+                   Rispondi(Copia)
+                   Principale.SalvaUnaCopiaToolStripMenuItem.PerformClick()
+                   Assert.DoesNotContain("8|PF01", File.ReadAllText(Copia))
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub StampaRasterPassaIlPNGAlVerboPrint()
         Esegui(Sub()
                    Dim Nome = Apri()
-                   ' Qui non c'è un verbo Print: la chiamata arriva e fallisce; senza PNG non parte.
+                   ' No Print verb here: the call arrives and fails; with no PNG it is not made.
                    Dim Errore = Record.Exception(Sub() Principale.StampaRasterEStrattoToolStripMenuItem.PerformClick())
                    Assert.IsType(Of ComponentModel.Win32Exception)(Errore)
                    File.Delete(Path.ChangeExtension(Nome, "PNG"))
