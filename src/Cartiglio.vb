@@ -6,7 +6,7 @@ Public Class Cartiglio
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
     Private Sub Cartiglio_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.TopMost = True 'Così la Voce Comando resta DOPO
@@ -41,9 +41,10 @@ Public Class Cartiglio
         Ridisegna2()
         ScalaAutomatica(PNG(I).PNGImmagine)
 
-        ' Margins over 400 mean no frame was found. The text boxes then keep the previous map's
-        ' values.
+        ' Margins over 400 mean no frame was found. The text boxes are then emptied, so the previous
+        ' map's margins are not applied to this one.
         If CorniceX1 > 400 Or CorniceY1 > 400 Or CorniceX2 > 400 Or CorniceY2 > 400 Then
+            TextBox1.Text = "" : TextBox2.Text = "" : TextBox3.Text = "" : TextBox4.Text = ""
             MsgBox("Mappa senza Cartiglio!" & vbCrLf & "Usare Selezione Finestra per Cartiglio!") : Exit Sub
         End If
 

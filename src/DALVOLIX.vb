@@ -168,6 +168,8 @@ Public Class DALVOLIX
         URLCompleto = url & ListaCartelle.SelectedItem.ToString() + "/" & NomeFile
 
         ' Scarica il file di testo e lo visualizza in una TextBox
+        ' The box is emptied first: a failed download leaves no text of the previous image.
+        TextBox1.Text = ""
         Using client As New WebClient()
             Try
                 Dim stream As Stream = client.OpenRead(URLCompleto)
@@ -218,8 +220,9 @@ Public Class DALVOLIX
         imageStream.Close()
 
         MancaImmagine = 1
-        ' New Bitmap draws a separate copy of the decoded image.
+        ' New Bitmap draws a separate copy of the decoded image, which is then released.
         BitMap = New Bitmap(immagine)
+        immagine.Dispose()
 
     End Sub
 
@@ -228,7 +231,7 @@ Public Class DALVOLIX
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
@@ -247,9 +250,9 @@ Public Class DALVOLIX
         Form5.Show()
         Dim Valore As Integer = ListBox3.Items.Count()
         For I As Long = 0 To ListBox3.Items.Count - 1
-            ' FileRemoto holds the local path to send, and FileLocale holds the server folder
-            ' name.
-            FileRemoto = CartellaOK_Geo + "\DALVOLIX\" + ListaCartelle.Items(ListaCartelle.SelectedIndex) + "\" + ListBox3.Items(I)
+            ' FileRemoto holds the local path to send, in the folder named after the province's
+            ' first two characters, and FileLocale holds the server folder name.
+            FileRemoto = CartellaOK_Geo + "\DALVOLIX\" + Mid(ListaCartelle.Items(ListaCartelle.SelectedIndex), 1, 2) + "\" + ListBox3.Items(I)
             FileLocale = ListaCartelle.Items(ListaCartelle.SelectedIndex)
             UploadFile1(FileRemoto, ftpServer + "/" + FileLocale, ftpUsername, ftpPassword)
             ' The .EMP file next to each PNG is sent to the same folder.

@@ -20,13 +20,15 @@ Public Class IncollaPNG
 
         FileRemoto = IO.Path.GetFullPath(CartellaOK_Geo & "\TEMP\pippo.PNG")
         FileLocale = IO.Path.GetFullPath(CartellaOK_Geo & "\TEMP\" & ArchivioEntita.RasterTot.ToString & ".PNG")
-        Clipboard.GetImage.Save(FileRemoto)
+        Dim Incollata As Image = Clipboard.GetImage
+        Incollata.Save(FileRemoto)
+        Incollata.Dispose()
         'rendo trasparente
         MakeTrasparent()   'uso File Remoto
         Dim Tmp As String
         ' Scale is computed from a fresh clipboard read, not from the transparent file on disk.
         ScalaAutomatica(CType(Clipboard.GetImage, Bitmap))
-        Mappe_TXT = Mappe_TXT & "6|" & "INQUADRAMENTO" & "|" & Pregeo.DecoMappa.INORD.ToString & "|" & Pregeo.DecoMappa.IEST.ToString & "|" & Pregeo.DecoMappa.ScalaMappa.ToString & FileLocale & "|" & vbCrLf
+        Mappe_TXT = Mappe_TXT & "6|" & "INQUADRAMENTO" & "|" & Pregeo.DecoMappa.INORD.ToString & "|" & Pregeo.DecoMappa.IEST.ToString & "|" & Pregeo.DecoMappa.ScalaMappa.ToString & "|" & FileLocale & "|" & vbCrLf
         PNG(ArchivioEntita.RasterTot).PNGNome = FileLocale
         PNG(ArchivioEntita.RasterTot).YPNG = Pregeo.DecoMappa.INORD
         PNG(ArchivioEntita.RasterTot).XPNG = Pregeo.DecoMappa.IEST

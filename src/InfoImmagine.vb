@@ -4,7 +4,7 @@ Public Class InfoImmagine
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub InfoImmagine_Load(sender As Object, e As EventArgs) Handles Me.Load

@@ -98,6 +98,7 @@ Public Class ProveDalvolix
 
     <Fact>
     Sub ImmagineCaricaPNGedEMPSenzaRigheDitta()
+        Metti(Web & "/PD", "PD_67890_F2.PNG")
         Esegui(Sub()
                    Dim F = Apri()
                    F.ListaImmagini.SelectedIndex = 0
@@ -108,6 +109,15 @@ Public Class ProveDalvolix
                    Assert.Equal(8, Module1.PuntoNumero)
                    Assert.Equal(4, Module1.NumeroFabb)
                    Assert.Equal(1990.0, Module1.PosBitmapX)
+                   ' An image whose EMP is missing: the message, and nothing of the previous extract.
+                   Rispondi(Annota())
+                   F.ListaImmagini.SelectedItem = "PD_67890_F2.PNG"
+                   Assert.StartsWith("Errore durante il download del file di testo:", Messaggi.Single())
+                   Assert.Equal(0, Module1.PuntoNumero)
+                   ' The toolbar's close button clears the drawing as closing the window does.
+                   F.ToolStripButton3.PerformClick()
+                   Assert.True(F.IsDisposed)
+                   Assert.Equal(0, Module1.MancaImmagine)
                End Sub)
     End Sub
 
@@ -176,15 +186,18 @@ Public Class ProveDalvolix
 
     <Fact>
     Sub AllineaArchivioCaricaISoloLocaliConLoroEMP()
+        ' A province listed by its full name: the local folder has its first two letters.
+        Directory.CreateDirectory(Web & "/PDPADOVA")
         Esegui(Sub()
                    Metti(Cartella & "/DALVOLIX/PD", "PD_99999_F9.PNG")
                    File.WriteAllText(Cartella & "/DALVOLIX/PD/PD_99999_F9.EMP", "8|P1|1|2|1|" & vbCrLf)
                    Dim F = Apri()
+                   F.ListaCartelle.SelectedItem = "PDPADOVA"
                    Rispondi(Annota())
                    F.ToolStripButton5.PerformClick()
                    Assert.Equal("Fatto!", Messaggi.Single())
-                   Assert.Equal(File.ReadAllBytes(Cartella & "/DALVOLIX/PD/PD_99999_F9.PNG"), File.ReadAllBytes(Web & "/PD/PD_99999_F9.PNG"))
-                   Assert.Equal("8|P1|1|2|1|" & vbCrLf, File.ReadAllText(Web & "/PD/PD_99999_F9.EMP"))
+                   Assert.Equal(File.ReadAllBytes(Cartella & "/DALVOLIX/PD/PD_99999_F9.PNG"), File.ReadAllBytes(Web & "/PDPADOVA/PD_99999_F9.PNG"))
+                   Assert.Equal("8|P1|1|2|1|" & vbCrLf, File.ReadAllText(Web & "/PDPADOVA/PD_99999_F9.EMP"))
                End Sub)
     End Sub
 

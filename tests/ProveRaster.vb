@@ -102,6 +102,7 @@ Public Class ProveRaster
                    Dim Salvata = Leggi(PNG(0).PNGNome)
                    Assert.Equal(0, Salvata.GetPixel(200, 100).A)
                    Assert.Equal(Color.Black.ToArgb, Salvata.GetPixel(20, 100).ToArgb)
+                   Assert.EndsWith("|2|" & PNG(0).PNGNome & "|" & vbCrLf, Mappe_TXT)
                    Forme.IncollaPNG.Close()
                End Sub)
     End Sub
@@ -142,7 +143,10 @@ Public Class ProveRaster
                    Assert.All(Linea.Take(14), Sub(L) Assert.Equal(-1, L.Congela))
                    Forme.InfoImmagine.ToolStripButton5.PerformClick()
                    Assert.All(Linea.Take(14), Sub(L) Assert.Equal(0, L.Congela))
-                   Forme.InfoImmagine.Close()
+                   ' The toolbar's close button ends the selection as the window's X does.
+                   Assert.Equal(0, RasterSelezionato)
+                   Forme.InfoImmagine.ToolStripButton1.PerformClick()
+                   Assert.Equal(-1, RasterSelezionato)
                End Sub)
     End Sub
 
@@ -261,7 +265,9 @@ Public Class ProveRaster
                    Clicca(1060, 4950)
                    Clicca(1700, 4480)
                    Assert.Equal({"31", "26", "50", "40"}, {Forme.Cartiglio.TextBox1.Text, Forme.Cartiglio.TextBox2.Text, Forme.Cartiglio.TextBox3.Text, Forme.Cartiglio.TextBox4.Text})
-                   Forme.Cartiglio.Close()
+                   ' The toolbar's close button ends the command as the window's X does.
+                   Forme.Cartiglio.ToolStripButton1.PerformClick()
+                   Assert.Equal(-1, RasterSelezionato)
                End Sub)
     End Sub
 
