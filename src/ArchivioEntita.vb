@@ -152,13 +152,12 @@ Module ArchivioEntita
         ' Str puts a leading space before a non-negative number, so the stored name carries it;
         ' Val skips leading spaces when reading it back.
         Sostituzione = Str(Val(Configura.NuovoNomePunto) + 1)
-        ' With fewer than two points the loop body never runs and the name keeps its value.
-        For Indice1 = 0 To ELE.Count - 2
-            If Val(Sostituzione) > Val(ELE.Item(Indice1 + 1)) Then
-                Configura.NuovoNomePunto = Sostituzione
-                Exit For
-            End If
+        ' The names are in ascending order and each one equal to the proposed name moves it on, so
+        ' the next name is the first free number after the one just used.
+        For Indice1 = 0 To ELE.Count - 1
+            If Val(Sostituzione) = Val(ELE.Item(Indice1)) Then Sostituzione = Str(Val(Sostituzione) + 1)
         Next
+        Configura.NuovoNomePunto = Sostituzione
     End Sub
 
     Public Structure A_Configura

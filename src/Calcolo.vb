@@ -90,6 +90,7 @@ Module Calcolo
         ' (0,10), distance 4 and Squadro 3 give (3,4).
         Configura.X = Configura.X1 + Squadro * Math.Sin((Configura.AZ) + 90 / 180 * Math.PI)
         Configura.Y = Configura.Y1 + Squadro * Math.Cos(Configura.AZ + 90 / 180 * Math.PI)
+        Configura.Z = Configura.Z1
 
         Configura.Nome = Configura.NuovoNomePunto
         Configura.Des = Configura.NuovaDescrizione
@@ -113,10 +114,8 @@ Module Calcolo
         Else
             Configura.AZ = 2 * Math.Atan(dx / (dy + Configura.D))
             If Configura.AZ < 0 Then Configura.AZ += 2 * Math.PI
-            If Not Configura.AZ = 0 Then
-                Configura.AZCent = Configura.AZ / Math.PI * 200 ' conv da radianti a centesimali
-            End If
         End If
+        Configura.AZCent = Configura.AZ / Math.PI * 200 ' conv da radianti a centesimali
 
 
     End Sub

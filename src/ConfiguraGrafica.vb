@@ -169,8 +169,9 @@ Module ConfiguraGrafica
                 End If
 
             Else
-                ' Writes straight over the file named in the form title, in ASCII.
-                My.Computer.FileSystem.WriteAllText(NomeFile, .Estratto, False, System.Text.Encoding.ASCII)
+                ' Writes the EMP of the file named in the form title, in ASCII: a PNG or DAT opened
+                ' there keeps its own content.
+                My.Computer.FileSystem.WriteAllText(IO.Path.ChangeExtension(NomeFile, "EMP"), .Estratto, False, System.Text.Encoding.ASCII)
                 TempNuoviPunti = ""
                 TempNuoviContorni = ""
                 NumeroAnteprimaContorno = 0
@@ -252,6 +253,7 @@ Module ConfiguraGrafica
                     SalvaModifiche()
                 End If
             Case Disegno_Punto_Top
+                PuntoVicino = 50000000
                 For Conta = 0 To PuntoTot - 1
                     Distanza = Math.Sqrt(Math.Pow((Punto(Conta).X1 - IncrocioXX), 2) + Math.Pow((Punto(Conta).Y1 - IncrocioYY), 2))
                     If Distanza < PuntoVicino Then
@@ -305,6 +307,20 @@ Module ConfiguraGrafica
             LimiteY2 = Punto(0).Y1 + 1
         End If
 
+        If ArchivioEntita.PuntoTot > 0 Then
+            Limitex1 = Punto(0).X1
+            LimiteY1 = Punto(0).Y1
+            Limitex2 = Punto(0).X1 + 1
+            LimiteY2 = Punto(0).Y1 + 1
+        End If
+        If ArchivioEntita.RasterTot > 0 Then
+
+            Limitex1 = PNG(0).XPNG
+            LimiteY1 = PNG(0).YPNG
+            Limitex2 = PNG(0).XPNG + 1
+            LimiteY2 = PNG(0).YPNG + 1
+        End If
+
         If MancaImmagine = 1 Then
             Limitex1 = PosBitmapX
             LimiteY1 = PosBitmapY
@@ -336,20 +352,6 @@ Module ConfiguraGrafica
             If LimiteY2 < PosBitmapY Then
                 LimiteY2 = PosBitmapY
             End If
-        End If
-
-        If ArchivioEntita.PuntoTot > 0 Then
-            Limitex1 = Punto(0).X1
-            LimiteY1 = Punto(0).Y1
-            Limitex2 = Punto(0).X1
-            LimiteY2 = Punto(0).Y1
-        End If
-        If ArchivioEntita.RasterTot > 0 Then
-
-            Limitex1 = PNG(0).XPNG
-            LimiteY1 = PNG(0).YPNG
-            Limitex2 = PNG(0).XPNG + 1
-            LimiteY2 = PNG(0).YPNG + 1
         End If
 
         For pc = 0 To NumeroMisurate - 1
@@ -798,9 +800,10 @@ Module ConfiguraGrafica
                 PuntoMouseY = PuntoY(Conta)
                 PuntoMouseZ = 0
                 PuntoMouseNome = PuntoNome(Conta)
+                PuntoMouseD = ""
             End If
         Next
-        For Conta = 0 To ArchivioEntita.PuntoTot
+        For Conta = 0 To ArchivioEntita.PuntoTot - 1
             Distanza = Math.Sqrt(Math.Pow((Punto(Conta).X1 - IncrocioXX), 2) + Math.Pow((Punto(Conta).Y1 - IncrocioYY), 2))
             If Distanza < PuntoVicino Then
                 PuntoVicino = Distanza

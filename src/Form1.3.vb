@@ -9,7 +9,7 @@ Partial Public Class Form1
             ' The name is padded with 15 spaces and its rightmost 14 characters are kept, so it is
             ' right-aligned and longer names lose their leading characters. For example, "12"
             ' becomes 12 spaces plus "12". Y is written before X.
-            Elenco.Add(Strings.Right("               " & ArchivioEntita.Punto(I).Nome, 14) & " " & Format(ArchivioEntita.Punto(I).Y1, "###########0.000") & " " & Format(ArchivioEntita.Punto(I).X1, "###########0.000") & " " & Format(ArchivioEntita.Punto(I).Z1, "###########0.000") & " " & ArchivioEntita.Punto(I).Descrizione)
+            Elenco.Add(Strings.Right("               " & ArchivioEntita.Punto(I).Nome, 14) & " " & Replace(Format(ArchivioEntita.Punto(I).Y1, "###########0.000") & " " & Format(ArchivioEntita.Punto(I).X1, "###########0.000") & " " & Format(ArchivioEntita.Punto(I).Z1, "###########0.000"), ",", ".") & " " & ArchivioEntita.Punto(I).Descrizione)
         Next I
         ' The sort is on the whole line, and names are right-aligned to a fixed width, so a
         ' shorter numeric name sorts before a longer one: "  9" comes before " 10".
@@ -19,9 +19,8 @@ Partial Public Class Form1
         For V = 0 To Elenco.Count - 1
             Testo = Testo & Elenco(V) & vbCrLf
         Next V
-        ' Format follows the current culture, which may use a comma as the decimal separator.
-        ' Every comma becomes a dot, including any comma inside a description.
-        Testo = Replace(Testo, ",", ".")
+        ' Format follows the current culture, which may use a comma as the decimal separator: the
+        ' coordinates above get dots, and a description keeps its commas.
         ' The file is overwritten each time. ASCII encoding turns any non-ASCII character into
         ' "?".
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO_ElencoPunti.TXT", Testo, False, System.Text.Encoding.ASCII)
@@ -242,9 +241,6 @@ Partial Public Class Form1
         EseguiComandoTAG()
     End Sub
     Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
-        ' This runs before the file dialog, so it takes effect even when the dialog is then
-        ' cancelled.
-        AzzeraVariabili()
         Dim Stringa As String
         Dim Riga As Object
         Dim Pezzo As Object
@@ -266,12 +262,14 @@ Partial Public Class Form1
         Else
             Exit Sub
         End If
+        ' The drawing is cleared only once a file is chosen, so a cancelled dialog keeps it.
+        AzzeraVariabili()
         Stringa = My.Computer.FileSystem.ReadAllText(NomeDelFile)
         ' Records must be separated by CRLF; a file using bare LF splits into a single element.
         Riga = Split(Stringa, vbCrLf)
-        ' The last element of the split is never read, so a record loads only if a CRLF follows
-        ' it; a trailing CRLF leaves an empty last element, which this skips.
-        For I = 0 To UBound(Riga) - 1
+        ' The last record loads with or without a CRLF after it; the empty element that a trailing
+        ' CRLF leaves matches no record type.
+        For I = 0 To UBound(Riga)
             Pezzo = Split(Riga(I), "|")
             ' Only "P" and "L" records load; other types are ignored. A P or L line with too few
             ' "|" fields throws on the missing index.

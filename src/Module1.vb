@@ -575,9 +575,9 @@ Sub ApriEstrattoAGG()
 
     If PregeoSiNo = 1 Then OFileDialog.InitialDirectory = DrivePregeoProg & "\pregeo\estratti\"
 
-    EliminaEstrattoInDocumenti()
-
     AzzeraVariabili()
+
+    EliminaEstrattoInDocumenti()
 
     Commando = Module1.Commando
     Module1.Commando = ""
@@ -1216,9 +1216,9 @@ Sub CaricaEstrattoOriginale()
 
             Split = Microsoft.VisualBasic.Split(SplitProposta(j), "|")
 
-            ' Only field 2 is tested for "L" here, whereas the original extract tests the whole
-            ' line.
-            If InStr(Split(2), "L") = 0 Then
+            ' As in the original extract, an "L" anywhere in the row sends it to the dashed pass
+            ' below instead.
+            If InStr(SplitProposta(j), "L") = 0 Then
 
                 If Left(SplitProposta(j), 4) = "7|0|" Then
 
@@ -1494,9 +1494,8 @@ Sub RinumeraPuntiEstratto()
 
     Next
 
-    ' This holds the text as it was before the loop, followed by the renamed text. It is kept here
-    ' because AzzeraVariabili clears EMP.
-    EstrattoTempEMP += EMP
+    ' This holds the renamed text. It is kept here because AzzeraVariabili clears EMP.
+    EstrattoTempEMP = EMP
 
     AzzeraVariabili()
 
@@ -1543,6 +1542,8 @@ Sub CreaEstrattodaEXCEL()
     ' The first row's second and third columns become the framing origin, with scale 1.
     EstrattoTempEMP = EstrattoTempEMP & "6|INQUADRAMENTO|" & TempEstratto(2) & "|" & TempEstratto(3) & "|1|0|0|0|" & vbCrLf
 
+    ' The open image is released first, as the other openers do, so the working PNG can be deleted.
+    AzzeraVariabili()
     EliminaEstrattoInDocumenti()
 
     TestoModifica = EstrattoTempEMP
@@ -1675,9 +1676,9 @@ Sub SalvaModificheEstratto()
 
     If MsgBox("Salvare le modifiche all'Estratto?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
         ' Encoding.ASCII writes each non-ASCII character as "?". The flag stays set if the user
-        ' answers No.
-        My.Computer.FileSystem.WriteAllText(NomeEstratto, LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
-        MsgBox("Salvato " & vbCrLf & vbCrLf & NomeEstratto)
+        ' answers No. The text goes to the EMP of the open file, never over its PNG, JPG or TIF.
+        My.Computer.FileSystem.WriteAllText(Path.ChangeExtension(NomeEstratto, "EMP"), LibrettoSplit.Estratto, False, System.Text.Encoding.ASCII)
+        MsgBox("Salvato " & vbCrLf & vbCrLf & Path.ChangeExtension(NomeEstratto, "EMP"))
         SalvaModificheEstrattoSiNo = 0
     End If
 

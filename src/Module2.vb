@@ -89,7 +89,7 @@ Module Module2
             If UCase(IO.Path.GetExtension(PNG(iRas).PNGNome)) = ".TIF" Then
                 ' The name is switched to PNG before writing, so mappe.txt and the EMP file refer
                 ' to the PNG.
-                PNG(iRas).PNGImmagine.Save(IO.Path.ChangeExtension(PNG(iRas).PNGNome, "PNG"))
+                PNG(iRas).PNGImmagine.Save(IO.Path.ChangeExtension(PNG(iRas).PNGNome, "PNG"), Imaging.ImageFormat.Png)
                 PNG(iRas).PNGNome = IO.Path.ChangeExtension(PNG(iRas).PNGNome, "PNG")
             End If
 

@@ -55,6 +55,17 @@ Public Class ProveComandi
                    Clic(2040, 1001)
                    Assert.Contains("Punto ESistente", Letto)
                    Assert.Equal(9, PuntoNumero)
+                   ' Opened as its PNG, the extract's rows go to the EMP beside it and the PNG stays.
+                   Dim Nome = Apri()
+                   Module1.Commando = Path.ChangeExtension(Nome, "PNG")
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Scala = 1 : CentroX = 1900 : CentroY = 1100
+                   Principale.DisegnaPuntoToolStripMenuItem.PerformClick()
+                   Clic(2020, 1060)
+                   Assert.Contains("8|9%|1060.000|2020.000|" & vbCrLf, File.ReadAllText(Nome))
+                   Using B As New Bitmap(Path.ChangeExtension(Nome, "PNG"))
+                       Assert.Equal(120, B.Width)
+                   End Using
                End Sub)
     End Sub
 
@@ -294,6 +305,8 @@ Public Class ProveComandi
                    Assert.Equal("51", Punto(0).Nome)
                    Assert.Equal("Picchetto", Punto(0).Descrizione)
                    Assert.Equal(1050.0, Punto(0).Y1)
+                   ' The next name is proposed even with a single point.
+                   Assert.Equal(52, Val(Configura.NuovoNomePunto))
                End Sub)
     End Sub
 
@@ -315,13 +328,17 @@ Public Class ProveComandi
                    Clic(2040, 1000)
                    Assert.Equal(2010.0, Punto(1).X1, 6)
                    Assert.Equal(62, Val(Configura.NuovoNomePunto))
+                   ' On two points with Z the squared point takes the Z along the line.
+                   Principale.AggiungiPunto("Q1", 2060, 1000, 10, "")
+                   Principale.AggiungiPunto("Q2", 2060, 1040, 30, "")
                    Principale.PuntoSquadroToolStripMenuItem.PerformClick()
-                   Clic(2000, 1000)
+                   Clic(2060, 1000)
                    Rispondi("62", "10", "5")
-                   Clic(2000, 1040)
-                   Assert.Equal("62", Punto(2).Nome)
-                   Assert.Equal(2005.0, Punto(2).X1, 6)
-                   Assert.Equal(1010.0, Punto(2).Y1, 6)
+                   Clic(2060, 1040)
+                   Assert.Equal("62", Punto(4).Nome)
+                   Assert.Equal(2065.0, Punto(4).X1, 6)
+                   Assert.Equal(1010.0, Punto(4).Y1, 6)
+                   Assert.Equal(15.0, Punto(4).Z1, 6)
                End Sub)
     End Sub
 

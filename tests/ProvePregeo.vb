@@ -175,6 +175,25 @@ Public Class ProvePregeo
         Next
     End Sub
 
+    ''' <summary>A CSV with its georeferenced map: the map is placed and Zoom Tutto takes in map
+    ''' and points.</summary>
+    <Fact>
+    Sub J12_CSVConMappaGeoreferenziata()
+        Dim Cartella = NuovaCartella()
+        Dim Csv = Path.Combine(Cartella, "MAPPA.CSV")
+        File.WriteAllText(Csv, "A1,1000.000,2000.000,0,SPIGOLO" & vbCrLf & "A2,1030.000,2040.000,0,SPIGOLO" & vbCrLf)
+        Dim Mappa = MappaGeoreferenziata()
+        Esegui(Sub()
+                   RasterTot = 0
+                   Module1.Commando = Csv
+                   Rispondi(MsgBoxResult.Yes, Mappa)
+                   Principale.PNEQDToolStripMenuItem.PerformClick()
+                   VerificaMappaPosata()
+                   Assert.Equal({1900.0, 1000.0, 2040.0}, {Limitex1, LimiteY1, Limitex2})
+                   Assert.InRange(LimiteY2, 1100.0, 1101.0)
+               End Sub)
+    End Sub
+
     <Fact>
     Sub J13_IncollaDaFoglioDiCalcolo()
         Esegui(Sub()

@@ -112,6 +112,9 @@ Public Class ProveVista
                    Dim Nome = Path.Combine(Path.GetDirectoryName(ScriviEstratto()), "LAVORO.TEAMGEO.TMG")
                    File.WriteAllText(Nome, "P|T1|1000.000|2000.000|0|Vertice|" & vbCrLf & "P|T2|1030.000|2040.000|0|Vertice|" & vbCrLf &
                                      "P|T3|1020.000|2010.000|0|Picchetto|" & vbCrLf & "L|1000.000|2000.000|0|1030.000|2040.000|0|MURO|" & vbCrLf)
+                   ' A cancelled dialog keeps the extract.
+                   Principale.ToolStripMenuItem22.PerformClick()
+                   Assert.Equal(4, NumeroLinee)
                    Rispondi(Nome)
                    Principale.ToolStripMenuItem22.PerformClick()
                    Assert.Equal(3, PuntoTot)
@@ -124,6 +127,12 @@ Public Class ProveVista
                    Ridisegna2()
                    Assert.False(Vicino(200, 150, Color.Black))
                    Assert.False(Vicino(100, 100, Color.Black))
+                   ' A work of a single point still gets a finite view.
+                   File.WriteAllText(Nome, "P|T1|1000.000|2000.000|0|Vertice|" & vbCrLf)
+                   PuntoTot = 0 : LineaTot = 0
+                   Rispondi(Nome)
+                   Principale.ToolStripMenuItem22.PerformClick()
+                   Assert.False(Double.IsInfinity(Scala) Or Double.IsNaN(CentroX) Or Double.IsNaN(CentroY))
                    PuntoTot = 0 : LineaTot = 0
                End Sub)
     End Sub
@@ -305,6 +314,15 @@ Public Class ProveVista
                    Dim Testo = File.ReadAllText(Copia), Immagine = File.ReadAllBytes(Path.ChangeExtension(Copia, "PNG"))
                    Assert.Equal(File.ReadAllText(Nome), Testo)
                    Assert.Equal(File.ReadAllBytes(Path.ChangeExtension(Nome, "PNG")), Immagine)
+                   ' An extract without PNG is copied alone.
+                   File.Delete(Path.ChangeExtension(Nome, "PNG"))
+                   Module1.Commando = Nome
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   Copia = Path.Combine(Path.GetDirectoryName(Copia), "COPIA2.EMP")
+                   Rispondi(Copia)
+                   Principale.SalvaUnaCopiaToolStripMenuItem.PerformClick()
+                   Assert.Equal(File.ReadAllText(Nome), File.ReadAllText(Copia))
+                   Assert.False(File.Exists(Path.ChangeExtension(Copia, "PNG")))
                End Sub)
     End Sub
 
@@ -368,6 +386,18 @@ Public Class ProveVista
                    Assert.True(Finestra.IsDisposed)
                    Assert.Equal(LibrettoSplit.Estratto, File.ReadAllText(Nome))
                    Assert.Equal(0, SalvaModificheEstrattoSiNo)
+                   ' Opened as its PNG: the changes go to the EMP beside it, the PNG stays an image.
+                   Dim Immagine = File.ReadAllBytes(Path.ChangeExtension(Nome, "PNG"))
+                   Module1.Commando = Path.ChangeExtension(Nome, "PNG")
+                   Principale.ToolStripMenuItem2.PerformClick()
+                   LibrettoSplit.Estratto = EMP_PROVA & "8|ALTRO|3.000|4.000|" & vbCrLf
+                   SalvaModificheEstrattoSiNo = 1
+                   Finestra = New Form1
+                   Maniglia = Finestra.Handle
+                   Rispondi(MsgBoxResult.Yes, MsgBoxResult.Ok)
+                   Finestra.ChiudiToolStripMenuItem.PerformClick()
+                   Assert.Equal(LibrettoSplit.Estratto, File.ReadAllText(Nome))
+                   Assert.Equal(Immagine, File.ReadAllBytes(Path.ChangeExtension(Nome, "PNG")))
                End Sub)
     End Sub
 
