@@ -1466,8 +1466,6 @@ Sub RinumeraPuntiEstratto()
     Dim EstrattoTempEMP, Estratto As String
     Dim NomePunto As String = ""
 
-    EstrattoTempEMP = EMP
-
     For i = 0 To PuntoNumero - 1
 
         ' Val reads leading digits only, so "12A" counts as 12 and a purely alphabetic name counts
