@@ -1,5 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Steps of the raster commands (Sposta_Raster2p, Cornice, Cornice2, Inquadra_Immagine,

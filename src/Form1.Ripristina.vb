@@ -1,7 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
-    'Richiesto da Progettazione Windows Form
 
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         ' Val reads only "." as the decimal separator, and ToString may write "," under some

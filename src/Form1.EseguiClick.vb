@@ -1,5 +1,4 @@
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Runs the step of the active drawing command (Comando_Disegno) at the clicked point
