@@ -119,7 +119,7 @@ Public Class Cartiglio
         Ridisegna2()
     End Sub
 
-    Private Sub ToolStripButton4_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         For I As Long = 0 To RasterTot - 1
             PictureBox1.Image = PNG(I).PNGImmagine
             RasterSelezionato = I

@@ -234,7 +234,7 @@ Public Class DALVOLIX
         Me.Close()
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         Rigenerazione
 
         AzzeraVariabili
@@ -327,7 +327,7 @@ Public Class DALVOLIX
     End Sub
 
 
-    Private Sub ToolStripButton7_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         RasterTot = 0
         AzzeraVariabili
 

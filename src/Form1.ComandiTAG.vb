@@ -235,7 +235,7 @@ Partial Public Class Form1
                 Ridisegna2()
         End Select
     End Sub
-    Private Sub ToolStripButton22_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton22.Click
+    Private Sub ToolStripButton22_Click(sender As Object, e As EventArgs) Handles ToolStripButton22.Click
         ComandoTAG = ToolStripButton22.Tag
         EseguiComandoTAG()
     End Sub

@@ -47,7 +47,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ToolStripMenuItem24_Click_1(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click
+    Private Sub ToolStripMenuItem24_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click
         ComandoTAG = "Info_Area"
         EseguiComandoTAG() : Exit Sub
     End Sub
