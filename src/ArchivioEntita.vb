@@ -6,9 +6,9 @@ Module ArchivioEntita
     ''' </summary>
     Public Configura As A_Configura
     Public SoloVisual As Integer = 5000
-    Public Sorry As New List(Of String)
-    Public SorryIndice As Integer
-    Public SorryCount As Integer
+    Public StatiAnnulla As New List(Of String)
+    Public StatiAnnullaIndice As Integer
+    Public StatiAnnullaCount As Integer
     ''' <summary>
     ''' Holds one of the command codes below; 0 means no command is active, and the point commands
     ''' set it back to 0 when their name dialog is cancelled.

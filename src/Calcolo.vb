@@ -122,15 +122,15 @@ Module Calcolo
 
     Public Sub Salvaundo()
 
-        SorryIndice += 1
-        ' After undo moves SorryIndice back, a save overwrites the next slot and later entries
+        StatiAnnullaIndice += 1
+        ' After undo moves StatiAnnullaIndice back, a save overwrites the next slot and later entries
         ' stay in the list.
-        If SorryCount > SorryIndice Then
-            Sorry.Item(SorryIndice) = LibrettoSplit.Estratto
+        If StatiAnnullaCount > StatiAnnullaIndice Then
+            StatiAnnulla.Item(StatiAnnullaIndice) = LibrettoSplit.Estratto
         Else
-            Sorry.Add(LibrettoSplit.Estratto)
-            SorryCount = Sorry.Count
-            SorryIndice = SorryCount - 1
+            StatiAnnulla.Add(LibrettoSplit.Estratto)
+            StatiAnnullaCount = StatiAnnulla.Count
+            StatiAnnullaIndice = StatiAnnullaCount - 1
         End If
     End Sub
 

@@ -9,7 +9,7 @@ Module ConfiguraGrafica
     Public PennasCHEMA As New Pen(Color.Red, 1)
     Public PennaInfoArea As New Pen(Color.Crimson, 2)
     Public PennaMosaico As New Pen(Color.Orange, 1)
-    Public TipoRasterselezionato As New Pen(Color.Red, 3)
+    Public PennaRasterSelezionato As New Pen(Color.Red, 3)
     Public ContorniProvvisori As New Pen(Color.Tomato, 2)
     Public ContornoVirtuale As New Pen(Color.Tomato, 1)
     ''' <summary>
@@ -133,12 +133,12 @@ Module ConfiguraGrafica
                 .EstrattoINQUADRAMENTO = TempNuovoInquadramento
             End If
             If TempEstrattoScala <> "" Then
-                Dim CzSP
-                CzSP = Split(LibrettoSplit.EstrattoINQUADRAMENTO, "|")
+                Dim Campi
+                Campi = Split(LibrettoSplit.EstrattoINQUADRAMENTO, "|")
                 ' Field 4 of the INQUADRAMENTO record (after "6", the name, Y and X) is the scale.
                 ' The record must have at least five fields.
-                CzSP(4) = TempEstrattoScala
-                .EstrattoINQUADRAMENTO = Join(CzSP, "|")
+                Campi(4) = TempEstrattoScala
+                .EstrattoINQUADRAMENTO = Join(Campi, "|")
             End If
             ' The rows just added are joined back into .Estratto before it is written.
             ComponiEstratto()
@@ -613,7 +613,7 @@ Module ConfiguraGrafica
     ''' CentroX/CentroY is the top-left corner, and Y decreases downward on screen. With Scala 2, an
     ''' 800x600 box and a corner at (1000, 5000), the view covers X 1000..1400 and Y 4700..5000.
     ''' </summary>
-    Public Sub DimensioneShermo()
+    Public Sub DimensioneSchermo()
         SchermoX1 = CentroX
         SchermoY1 = CentroY - Form1.PictureBox1.Height / Scala
         SchermoX2 = CentroX + Form1.PictureBox1.Width / Scala

@@ -46,7 +46,7 @@ Public Class DALVOLIX
 
     Private Sub ListaCartelle_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListaCartelle.SelectedIndexChanged
         Dim i As Long, j As Long
-        Dim punatori As String = ""
+        Dim Codici As String = ""
         Dim ch As Integer
         Dim LForm As Form
         Dim NomeComune As String
@@ -109,19 +109,19 @@ Public Class DALVOLIX
             ' Takes characters 4 to 8 of each name. For example, "AB_12345_X.PNG" gives "12345".
             NP = Mid(ListaImmagini.Items(i), 4, 5)
             ' This is a substring test on the joined string, so a code that already appears
-            ' anywhere inside punatori is not added again.
-            If InStr(punatori, NP) = 0 Then
-                punatori = punatori + NP + "_"
+            ' anywhere inside Codici is not added again.
+            If InStr(Codici, NP) = 0 Then
+                Codici = Codici + NP + "_"
             End If
         Next
 
         ListBox4.Items.Clear()
-        Dim pun As Object
-        pun = Split(punatori, "_")
+        Dim ElencoCodici As Object
+        ElencoCodici = Split(Codici, "_")
         ' The string ends with "_", which leaves an empty last element after Split; stopping at
         ' UBound - 1 skips it.
-        For i = 0 To UBound(pun) - 1
-            ListBox4.Items.Add(pun(i))
+        For i = 0 To UBound(ElencoCodici) - 1
+            ListBox4.Items.Add(ElencoCodici(i))
         Next
 
     End Sub

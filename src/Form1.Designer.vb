@@ -124,7 +124,7 @@ Partial Class Form1
         Me.TastozoomToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TastozoomMenoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PulsanteDestroMousePANDinamicoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ESCInterrmompeIlComandoAttivoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ESCInterrompeIlComandoAttivoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CentraSuPuntoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GeorefToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
@@ -132,7 +132,7 @@ Partial Class Form1
         Me.ScalaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.INFOIMMAGINEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ScalaGraficaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InquadramentoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InquadramentoRasterEstrattoManualeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SpostaRasterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -1072,7 +1072,7 @@ Partial Class Form1
         '
         'ComandiDaTastieraToolStripMenuItem
         '
-        Me.ComandiDaTastieraToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Numerico8SpostaSuToolStripMenuItem, Me.Numerico2spostaGiùToolStripMenuItem, Me.Numerico4spostaSinistraToolStripMenuItem, Me.Numerico6spostaDestraToolStripMenuItem, Me.Numerico5zoomTuttoToolStripMenuItem, Me.ToolStripMenuItem18, Me.CtrlFrecciaSuspostaSuToolStripMenuItem, Me.CtrlFrecciaGiùspostaGiùToolStripMenuItem, Me.CtrlFrecciaSinistraspostaSinistraToolStripMenuItem, Me.CtrlFrecciaDestraspostaDestraToolStripMenuItem, Me.TastozoomToolStripMenuItem, Me.TastozoomMenoToolStripMenuItem, Me.PulsanteDestroMousePANDinamicoToolStripMenuItem, Me.ESCInterrmompeIlComandoAttivoToolStripMenuItem})
+        Me.ComandiDaTastieraToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Numerico8SpostaSuToolStripMenuItem, Me.Numerico2spostaGiùToolStripMenuItem, Me.Numerico4spostaSinistraToolStripMenuItem, Me.Numerico6spostaDestraToolStripMenuItem, Me.Numerico5zoomTuttoToolStripMenuItem, Me.ToolStripMenuItem18, Me.CtrlFrecciaSuspostaSuToolStripMenuItem, Me.CtrlFrecciaGiùspostaGiùToolStripMenuItem, Me.CtrlFrecciaSinistraspostaSinistraToolStripMenuItem, Me.CtrlFrecciaDestraspostaDestraToolStripMenuItem, Me.TastozoomToolStripMenuItem, Me.TastozoomMenoToolStripMenuItem, Me.PulsanteDestroMousePANDinamicoToolStripMenuItem, Me.ESCInterrompeIlComandoAttivoToolStripMenuItem})
         Me.ComandiDaTastieraToolStripMenuItem.Image = CType(resources.GetObject("ComandiDaTastieraToolStripMenuItem.Image"), System.Drawing.Image)
         Me.ComandiDaTastieraToolStripMenuItem.Name = "ComandiDaTastieraToolStripMenuItem"
         Me.ComandiDaTastieraToolStripMenuItem.Size = New System.Drawing.Size(220, 26)
@@ -1167,11 +1167,11 @@ Partial Class Form1
         Me.PulsanteDestroMousePANDinamicoToolStripMenuItem.Size = New System.Drawing.Size(364, 26)
         Me.PulsanteDestroMousePANDinamicoToolStripMenuItem.Text = "Pulsante - Destro Mouse (PAN Dinamico)"
         '
-        'ESCInterrmompeIlComandoAttivoToolStripMenuItem
+        'ESCInterrompeIlComandoAttivoToolStripMenuItem
         '
-        Me.ESCInterrmompeIlComandoAttivoToolStripMenuItem.Name = "ESCInterrmompeIlComandoAttivoToolStripMenuItem"
-        Me.ESCInterrmompeIlComandoAttivoToolStripMenuItem.Size = New System.Drawing.Size(364, 26)
-        Me.ESCInterrmompeIlComandoAttivoToolStripMenuItem.Text = "ESC - Interrmompe il Comando Attivo"
+        Me.ESCInterrompeIlComandoAttivoToolStripMenuItem.Name = "ESCInterrompeIlComandoAttivoToolStripMenuItem"
+        Me.ESCInterrompeIlComandoAttivoToolStripMenuItem.Size = New System.Drawing.Size(364, 26)
+        Me.ESCInterrompeIlComandoAttivoToolStripMenuItem.Text = "ESC - Interrmompe il Comando Attivo"
         '
         'CentraSuPuntoToolStripMenuItem
         '
@@ -1181,7 +1181,7 @@ Partial Class Form1
         '
         'GeorefToolStripMenuItem
         '
-        Me.GeorefToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem6, Me.ToolStripSeparator6, Me.ScalaToolStripMenuItem, Me.INFOIMMAGINEToolStripMenuItem, Me.ScalaGraficaToolStripMenuItem, Me.ScalaEasterEstrattoManualeToolStripMenuItem, Me.InquadramentoToolStripMenuItem, Me.InquadramentoRasterEstrattoManualeToolStripMenuItem, Me.SpostaRasterToolStripMenuItem, Me.ToolStripSeparator9, Me.FinestraXCartiglioToolStripMenuItem, Me.ToolStripSeparator7, Me.EsportaDXFToolStripMenuItem, Me.ToolStripSeparator8, Me.VisualizzaToolStripMenuItem, Me.ToolStripSeparator10, Me.DALVOLIXWebArchiveToolStripMenuItem, Me.ArchiviaToolStripMenuItem})
+        Me.GeorefToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem6, Me.ToolStripSeparator6, Me.ScalaToolStripMenuItem, Me.INFOIMMAGINEToolStripMenuItem, Me.ScalaGraficaToolStripMenuItem, Me.ScalaRasterEstrattoManualeToolStripMenuItem, Me.InquadramentoToolStripMenuItem, Me.InquadramentoRasterEstrattoManualeToolStripMenuItem, Me.SpostaRasterToolStripMenuItem, Me.ToolStripSeparator9, Me.FinestraXCartiglioToolStripMenuItem, Me.ToolStripSeparator7, Me.EsportaDXFToolStripMenuItem, Me.ToolStripSeparator8, Me.VisualizzaToolStripMenuItem, Me.ToolStripSeparator10, Me.DALVOLIXWebArchiveToolStripMenuItem, Me.ArchiviaToolStripMenuItem})
         Me.GeorefToolStripMenuItem.Name = "GeorefToolStripMenuItem"
         Me.GeorefToolStripMenuItem.Size = New System.Drawing.Size(70, 25)
         Me.GeorefToolStripMenuItem.Text = "Mappe"
@@ -1221,14 +1221,14 @@ Partial Class Form1
         Me.ScalaGraficaToolStripMenuItem.Text = "Scala su 2 Punti"
         Me.ScalaGraficaToolStripMenuItem.ToolTipText = "Calcola la Scala dell'Immagine Raster"
         '
-        'ScalaEasterEstrattoManualeToolStripMenuItem
+        'ScalaRasterEstrattoManualeToolStripMenuItem
         '
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem.Enabled = False
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem.Image = CType(resources.GetObject("ScalaEasterEstrattoManualeToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem.Name = "ScalaEasterEstrattoManualeToolStripMenuItem"
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem.Size = New System.Drawing.Size(240, 26)
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem.Text = "Calibrazione Scala"
-        Me.ScalaEasterEstrattoManualeToolStripMenuItem.Visible = False
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem.Enabled = False
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem.Image = CType(resources.GetObject("ScalaRasterEstrattoManualeToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem.Name = "ScalaRasterEstrattoManualeToolStripMenuItem"
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem.Size = New System.Drawing.Size(240, 26)
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem.Text = "Calibrazione Scala"
+        Me.ScalaRasterEstrattoManualeToolStripMenuItem.Visible = False
         '
         'InquadramentoToolStripMenuItem
         '

@@ -24,9 +24,9 @@ Partial Public Class Form1
 
     Private Sub PrimoStatoAnnulla()
         ' The extract just opened is the first state, so the first change can be undone.
-        Sorry.Clear()
-        SorryCount = 0
-        SorryIndice = -1
+        StatiAnnulla.Clear()
+        StatiAnnullaCount = 0
+        StatiAnnullaIndice = -1
         Salvaundo()
     End Sub
 

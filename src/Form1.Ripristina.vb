@@ -18,13 +18,13 @@ Partial Public Class Form1
     Private Sub ToolStripMenuItem21_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem21.Click
         ' Only steps forward while a later saved state exists. On the last state the index stays
         ' unchanged.
-        If ArchivioEntita.SorryIndice < ArchivioEntita.SorryCount - 1 Then
-            ArchivioEntita.SorryIndice += 1
+        If ArchivioEntita.StatiAnnullaIndice < ArchivioEntita.StatiAnnullaCount - 1 Then
+            ArchivioEntita.StatiAnnullaIndice += 1
             NumeroParticelle = 0
             PuntoNumero = 0
             NumeroFabb = 0 : NumeroLinee = 0 : NumeroLineeTrat = 0 : NumeroMisurate = 0 : NumeroSchemA = 0 : NumeroLineeTrat = 0 : NumeroLineeP = 0
             Proposta = "" : Libretto = ""
-            Pregeo.LibrettoSplit.Estratto = ArchivioEntita.Sorry(ArchivioEntita.SorryIndice)
+            Pregeo.LibrettoSplit.Estratto = ArchivioEntita.StatiAnnulla(ArchivioEntita.StatiAnnullaIndice)
             EMP = Pregeo.LibrettoSplit.Estratto
 
             ' The centre is saved before reloading and restored afterwards, so any centre

@@ -120,10 +120,10 @@ Partial Public Class Form1
     Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents GraficaRasterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ScalaGraficaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ESCInterrmompeIlComandoAttivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ESCInterrompeIlComandoAttivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InterrompiComandoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImmaginePNGToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ScalaEasterEstrattoManualeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScalaRasterEstrattoManualeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InquadramentoRasterEstrattoManualeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StampaRasterEStrattoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

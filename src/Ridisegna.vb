@@ -21,7 +21,7 @@ Module Ridisegna
         Dim G As Graphics = Graphics.FromImage(Vista)
         Dim I As Long
         If AntiAliasing = 1 Then G.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-        DimensioneShermo()
+        DimensioneSchermo()
 
         ' The extent goes under all: it often matches the raster's outline, which stays visible.
         If IngombroDisegno = 1 Then
@@ -35,7 +35,7 @@ Module Ridisegna
         For I = 0 To RasterTot - 1
             Raster(G, PNG(I).PNGImmagine, PNG(I).XPNG, PNG(I).YPNG, PNG(I).ScalaPNG)
             If ContornoMappa = 1 Then Riquadro(G, PennaMosaico, PNG(I).PNGImmagine, PNG(I).XPNG, PNG(I).YPNG, PNG(I).ScalaPNG)
-            If I = RasterSelezionato Then Riquadro(G, TipoRasterselezionato, PNG(I).PNGImmagine, PNG(I).XPNG, PNG(I).YPNG, PNG(I).ScalaPNG)
+            If I = RasterSelezionato Then Riquadro(G, PennaRasterSelezionato, PNG(I).PNGImmagine, PNG(I).XPNG, PNG(I).YPNG, PNG(I).ScalaPNG)
         Next
 
         If EstrattoSiNo = 1 Then
@@ -126,7 +126,7 @@ Module Ridisegna
 
     ''' <summary>
     ''' Draws only the part of the image that falls in the view (SchermoX1..SchermoY2 from
-    ''' DimensioneShermo), so a high zoom does not enlarge the whole image. ScalaImg is in
+    ''' DimensioneSchermo), so a high zoom does not enlarge the whole image. ScalaImg is in
     ''' units per image pixel.
     ''' </summary>
     Private Sub Raster(G As Graphics, Immagine As Image, X As Double, Y As Double, ScalaImg As Double)

@@ -208,7 +208,7 @@ Public Class ProveRaster
                    Prepara()
                    EstrattoPNG()
                    ' The item is hidden and disabled: enabled to click it.
-                   With Principale.ScalaEasterEstrattoManualeToolStripMenuItem
+                   With Principale.ScalaRasterEstrattoManualeToolStripMenuItem
                        .Visible = True : .Enabled = True
                        .PerformClick()
                        .Visible = False : .Enabled = False
