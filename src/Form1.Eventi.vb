@@ -100,19 +100,19 @@ Partial Public Class Form1
     End Sub
 
     Private Sub AffiancaOrizzontale_Click(sender As Object, e As EventArgs) Handles AffiancaToolStripMenuItem.Click, AffiancaOrizzontaleToolStripMenuItem1.Click
-        Zoom_Orizzontale()
+        AffiancaOrizzontale()
     End Sub
 
     Private Sub AffiancaVerticale_Click(sender As Object, e As EventArgs) Handles AffiancaVerticaleToolStripMenuItem.Click, AffiancaVerticaleToolStripMenuItem1.Click
-        zoom_verticale()
+        AffiancaVerticale()
     End Sub
 
     Private Sub AffiancaStep2_Click(sender As Object, e As EventArgs) Handles AffiancaStep2ToolStripMenuItem.Click, AffiancaStep2ToolStripMenuItem1.Click
-        zoom_step2()
+        AffiancaStep2()
     End Sub
 
     Private Sub AffiancaStep3_Click(sender As Object, e As EventArgs) Handles AffiancaStep3ToolStripMenuItem.Click, AffiancaStep3ToolStripMenuItem1.Click
-        zoom_step3()
+        AffiancaStep3()
     End Sub
 
     Private Sub DALVOLIXWebArchiveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DALVOLIXWebArchiveToolStripMenuItem.Click

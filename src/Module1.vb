@@ -327,13 +327,10 @@ Sub ApriEstrattoXYZ()
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
         ImportaMappaPNG()
     Else
-        Dim NettoJ As String
-        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
         ' A 1×1 placeholder PNG is saved so that ApriEstratto finds an image beside the working
         ' extract.
-        Dim Bitmap1 = New Bitmap(1, 1)
-        Form1.PictureBox5.Image = Bitmap1
-        Form1.PictureBox5.Image.Save(NettoJ)
+        Form1.PictureBox5.Image = New Bitmap(1, 1)
+        Form1.PictureBox5.Image.Save(Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
     End If
 
     ' Setting this lets ApriEstratto open the written file without a dialog; ApriEstratto then
@@ -472,11 +469,8 @@ Sub ApriEstrattoCSV()
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
         ImportaMappaPNG()
     Else
-        Dim NettoJ As String
-        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
-        Dim Bitmap1 = New Bitmap(1, 1)
-        Form1.PictureBox5.Image = Bitmap1
-        Form1.PictureBox5.Image.Save(NettoJ)
+        Form1.PictureBox5.Image = New Bitmap(1, 1)
+        Form1.PictureBox5.Image.Save(Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
     End If
 
     Module1.Commando = Commando
@@ -626,12 +620,8 @@ Sub ApriEstrattoAGG()
         ImportaMappaPNG()
     Else
 
-        Dim NettoJ As String
-
-        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
-        Dim Bitmap1 = New Bitmap(1, 1)
-        Form1.PictureBox5.Image = Bitmap1
-        Form1.PictureBox5.Image.Save(NettoJ)
+        Form1.PictureBox5.Image = New Bitmap(1, 1)
+        Form1.PictureBox5.Image.Save(Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
 
     End If
 
@@ -1556,12 +1546,8 @@ Sub CreaEstrattodaEXCEL()
 
     Else
 
-        Dim NettoJ As String
-
-        NettoJ = Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG")
-        Dim Bitmap1 = New Bitmap(1, 1)
-        Form1.PictureBox5.Image = Bitmap1
-        Form1.PictureBox5.Image.Save(NettoJ)
+        Form1.PictureBox5.Image = New Bitmap(1, 1)
+        Form1.PictureBox5.Image.Save(Path.GetFullPath(CartellaOK_Geo & "\Estratto.PNG"))
 
     End If
 

@@ -4,7 +4,7 @@ Module Module2
     ' Carica Libretto da PDF
     '-------------------------------------------------------------------------------------------
     Public Sub EsplodiPDFPubblico()
-        Dim I As Object, PlanimetriePresenti As String, PlanimetriaAccettata As Long
+        Dim Parti As Object, NomeFile As String, Indice As Long
 
         EsplodiPDFPubblicoPregeo()
         ' Only the last dot-separated part is replaced, so "C:\a.b\libretto.pdf" becomes
@@ -27,16 +27,16 @@ Module Module2
         Next
 
         NomeEstratto = ""
-        For PlanimetriaAccettata = 0 To Form1.ListBox2.Items.Count - 1
-            PlanimetriePresenti = Form1.ListBox2.Items(PlanimetriaAccettata)
-            Dim MIO As New System.IO.StreamReader(PlanimetriePresenti)
+        For Indice = 0 To Form1.ListBox2.Items.Count - 1
+            NomeFile = Form1.ListBox2.Items(Indice)
+            Dim Lettore As New System.IO.StreamReader(NomeFile)
             Dim P$ = ""
-            P = MIO.ReadLine
-            MIO.Close()
+            P = Lettore.ReadLine
+            Lettore.Close()
             ' Only the first line of each extract is checked, and the first file in list order
             ' that matches wins.
             If InStr(P, PDF_CodiceEstratto) > 0 Then
-                NomeEstratto = PlanimetriePresenti
+                NomeEstratto = NomeFile
                 Exit For
             End If
         Next
@@ -45,35 +45,35 @@ Module Module2
         Proposta = PDF_Proposta
         EMP = PDF_Proposta
         ' Text before the marker goes to EMP, and text after it becomes the new proposal.
-        I = Split(EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
-        EMP = I(0)
-        If UBound(I) > 0 Then
-            PDF_Proposta = I(1)
+        Parti = Split(EMP, "6|ESTRATTO DI MAPPA AGGIORNATO|")
+        EMP = Parti(0)
+        If UBound(Parti) > 0 Then
+            PDF_Proposta = Parti(1)
             SplitProposta = Split(PDF_Proposta, vbCrLf)
         End If
 
         ' With no matching extract, the PictureBox5 image is saved as Dioptra.PNG. The PNG check
         ' below then finds it, so MancaImmagine ends as 1.
         If NomeEstratto = "" Then
-            PlanimetriePresenti = IO.Path.GetFullPath(CartellaOK_Geo & "\Dioptra.PNG")
-            Form1.PictureBox5.Image.Save(PlanimetriePresenti)
-            NomeEstratto = PlanimetriePresenti
+            NomeFile = IO.Path.GetFullPath(CartellaOK_Geo & "\Dioptra.PNG")
+            Form1.PictureBox5.Image.Save(NomeFile)
+            NomeEstratto = NomeFile
         End If
 
 
-        I = Split(NomeEstratto, ".")
-        I(UBound(I)) = "PNG"
+        Parti = Split(NomeEstratto, ".")
+        Parti(UBound(Parti)) = "PNG"
 
-        PlanimetriePresenti = Join(I, ".")
+        NomeFile = Join(Parti, ".")
         ' A value of -1 means no PNG existed next to the extract and the PictureBox5 image was
         ' saved in its place.
         MancaImmagine = -1
-        If My.Computer.FileSystem.FileExists(PlanimetriePresenti) Then
+        If My.Computer.FileSystem.FileExists(NomeFile) Then
             MancaImmagine = 1
-            BitMap = New Bitmap(PlanimetriePresenti)
+            BitMap = New Bitmap(NomeFile)
         Else
-            Form1.PictureBox5.Image.Save(PlanimetriePresenti)
-            BitMap = New Bitmap(PlanimetriePresenti)
+            Form1.PictureBox5.Image.Save(NomeFile)
+            BitMap = New Bitmap(NomeFile)
         End If
 
     End Sub
@@ -107,9 +107,9 @@ Module Module2
     End Sub
 
     '-------------------------------------------------------------------------------------------
-    ' Zoom orizzontale
+    ' Affianca orizzontale
     '-------------------------------------------------------------------------------------------
-    Public Sub Zoom_Orizzontale()
+    Public Sub AffiancaOrizzontale()
         Dim iRas As Integer
         For iRas = 1 To RasterTot - 1
             ' Each image starts where the previous one ends. For example, X 1000 plus width 2000
@@ -121,9 +121,9 @@ Module Module2
     End Sub
 
     '-------------------------------------------------------------------------------------------
-    ' Zoom verticale
+    ' Affianca verticale
     '-------------------------------------------------------------------------------------------
-    Public Sub zoom_verticale()
+    Public Sub AffiancaVerticale()
         Dim iRas As Integer
         For iRas = 1 To RasterTot - 1
             PNG(iRas).XPNG = PNG(iRas - 1).XPNG
@@ -135,9 +135,9 @@ Module Module2
 
 
     '-------------------------------------------------------------------------------------------
-    ' Zoom Normale
+    ' Affianca Step 2
     '-------------------------------------------------------------------------------------------
-    Public Sub zoom_step2()
+    Public Sub AffiancaStep2()
         Dim iRas As Integer
         ' Image iRas goes right of iRas-1, and iRas+1 goes below iRas-1.
         For iRas = 1 To RasterTot - 1 Step 2
@@ -150,9 +150,9 @@ Module Module2
     End Sub
 
     '-------------------------------------------------------------------------------------------
-    ' Zoom Normale 3
+    ' Affianca Step 3
     '-------------------------------------------------------------------------------------------
-    Public Sub zoom_step3()
+    Public Sub AffiancaStep3()
         Dim iRas As Integer
         ' Two images go in a row right of iRas-1, and the third goes below iRas-1.
         For iRas = 1 To RasterTot - 1 Step 3
