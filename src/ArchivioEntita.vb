@@ -132,8 +132,8 @@ Module ArchivioEntita
 
     Public Sub IncrementaNuovoNome()
 
-        Dim Sostituzione, NUMERO As String
-        Dim Indice1, Indice2 As Long
+        Dim Sostituzione As String
+        Dim Indice1 As Long
         Dim ELE As New List(Of String)
 
 

@@ -38,8 +38,7 @@ Public Class Automatic
         ' The clipboard round trip hands ScalaAutomatica a Bitmap and replaces the user's
         ' clipboard contents.
         Clipboard.SetImage(PNG(indice).PNGImmagine)
-        Dim bitMap1 As Bitmap = Clipboard.GetImage()
-        ScalaAutomatica(bitMap1)
+        ScalaAutomatica(Clipboard.GetImage())
 
         Label2.Text = Replace(DecoMappa.ScalaMappa, ",", ".")
         TextBox2.Text = DecoMappa.ParolaNord
@@ -79,8 +78,7 @@ Public Class Automatic
 
         PictureBox1.Image = PNG(indice).PNGImmagine
         Clipboard.SetImage(PNG(indice).PNGImmagine)
-        Dim bitMap1 As Bitmap = Clipboard.GetImage()
-        ScalaAutomatica(bitMap1)
+        ScalaAutomatica(Clipboard.GetImage())
 
         PNG(indice).ScalaPNG = DecoMappa.ScalaMappa
         ' Origin from the typed reference point: Est minus ParametroEst times scale, e.g. 1000 -

@@ -52,7 +52,7 @@ Module Calcolo
 
     Public Sub PuntoSquadro()
         Dim VV As String
-        Dim Distanza1, Squadro, X1, Y1 As Double
+        Dim Distanza1, Squadro As Double
 
         NomePunto.ShowDialog()
         If ContinuaSiNo = -1 Then

@@ -11,7 +11,6 @@ Public Class DALVOLIX
         Dim Sigle As Object
         Prosigle = My.Computer.FileSystem.ReadAllText(My.Application.Info.DirectoryPath + "\Prosigle.txt")
         Sigle = Split(Prosigle, vbCrLf)
-        Dim NomeComune As String
         Dim indice As Long
         Dim percorso As String
 
@@ -48,8 +47,6 @@ Public Class DALVOLIX
         Dim i As Long, j As Long
         Dim Codici As String = ""
         Dim ch As Integer
-        Dim LForm As Form
-        Dim NomeComune As String
         Dim NP As String
         'devo cominciare a trattare i file nella cartella remota
 
@@ -129,7 +126,6 @@ Public Class DALVOLIX
     Private Sub ListaImmagini_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListaImmagini.SelectedIndexChanged
         Dim EMPLocale As String
         Dim EMP1 As Object
-        Dim EMP2 As String
         Dim riga As Integer
 
         AzzeraVariabili

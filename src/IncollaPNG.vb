@@ -25,9 +25,8 @@ Public Class IncollaPNG
         Incollata.Dispose()
         'rendo trasparente
         MakeTrasparent()   'uso File Remoto
-        Dim Tmp As String
         ' Scale is computed from a fresh clipboard read, not from the transparent file on disk.
-        ScalaAutomatica(CType(Clipboard.GetImage, Bitmap))
+        ScalaAutomatica(Clipboard.GetImage)
         Mappe_TXT = Mappe_TXT & "6|" & "INQUADRAMENTO" & "|" & Pregeo.DecoMappa.INORD.ToString & "|" & Pregeo.DecoMappa.IEST.ToString & "|" & Pregeo.DecoMappa.ScalaMappa.ToString & "|" & FileLocale & "|" & vbCrLf
         PNG(ArchivioEntita.RasterTot).PNGNome = FileLocale
         PNG(ArchivioEntita.RasterTot).YPNG = Pregeo.DecoMappa.INORD

@@ -21,9 +21,8 @@ Public Class InfoImmagine
         ' Only a single raster is auto-selected. Setting SelectedIndex fires SelectedIndexChanged,
         ' which fills the info list; with zero or several rasters the user must pick one.
         If ListBox1.Items.Count = 1 Then ListBox1.SelectedIndex = 0 Else Return
-        Dim i2 As Integer = 0
-        PictureBox1.Image = DecodificaMappa.PNG(i2).PNGImmagine
-        RasterSelezionato = i2
+        PictureBox1.Image = DecodificaMappa.PNG(0).PNGImmagine
+        RasterSelezionato = 0
         AntiAliasing = 1
         Ridisegna.Ridisegna2()
     End Sub
@@ -41,11 +40,9 @@ Public Class InfoImmagine
         ' The image goes through the clipboard to become the bitmap passed to ScalaAutomatica.
         ' Whatever the user had on the clipboard is replaced.
         Clipboard.SetImage(DecodificaMappa.PNG(i).PNGImmagine)
-        Dim MyBitMap As Bitmap = Clipboard.GetImage
-
         ' The Pregeo.DecoMappa values listed below are read only after this call, so they reflect
         ' the selected map.
-        ScalaAutomatica(MyBitMap)
+        ScalaAutomatica(Clipboard.GetImage)
 
         ListBox3.Items.Clear()
         ' The comma is replaced so scale and origin always show a dot decimal separator; the X and
