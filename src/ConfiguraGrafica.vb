@@ -181,24 +181,24 @@ Module ConfiguraGrafica
     End Sub
     Public Sub IlPiuVicinoPunto()
         Dim Conta As Integer
-        Dim PuntoVicino As Double
+        Dim DistanzaMinima As Double
         Dim Distanza As Double
-        Dim Cx As Integer = 0
+        Dim IndiceVicino As Integer = 0
         Conta = 0
-        ' The search is seeded with point 0 and Cx = 0, so point 0 is read even when PuntoNumero
+        ' The search is seeded with point 0 and IndiceVicino = 0, so point 0 is read even when PuntoNumero
         ' is 0.
-        PuntoVicino = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
+        DistanzaMinima = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
         For Conta = 0 To PuntoNumero - 1
             Distanza = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
-            If Distanza < PuntoVicino Then
-                PuntoVicino = Distanza
-                Cx = Conta
+            If Distanza < DistanzaMinima Then
+                DistanzaMinima = Distanza
+                IndiceVicino = Conta
             End If
         Next
         ' A click closer than Intorno / 2 reuses the nearest point, and Intorno <= 0 always reuses
         ' it. Otherwise a new point is created at the click.
-        If PuntoVicino < Intorno / 2 Or Intorno <= 0 Then
-            AnteprimaContorno(NumeroAnteprimaContorno) = Cx
+        If DistanzaMinima < Intorno / 2 Or Intorno <= 0 Then
+            AnteprimaContorno(NumeroAnteprimaContorno) = IndiceVicino
             NumeroAnteprimaContorno = NumeroAnteprimaContorno + 1
             ' The outline is closed when the last index equals the first one and there are at
             ' least two entries; Form3 then takes over.
@@ -224,25 +224,25 @@ Module ConfiguraGrafica
     End Sub
     Public Sub NuovoPunto()
         Dim Conta As Integer
-        Dim PuntoVicino As Double
+        Dim DistanzaMinima As Double
         Dim Distanza As Double
-        Dim Cx As Integer
-        Cx = 0
+        Dim IndiceVicino As Integer
+        IndiceVicino = 0
         Conta = 0
 
-        PuntoVicino = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
+        DistanzaMinima = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
 
         Select Case Comando_Disegno
             Case Disegna_Punto_Estratto
                 For Conta = 0 To PuntoNumero - 1
                     Distanza = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
-                    If Distanza < PuntoVicino Then
-                        PuntoVicino = Distanza
-                        Cx = Conta
+                    If Distanza < DistanzaMinima Then
+                        DistanzaMinima = Distanza
+                        IndiceVicino = Conta
                     End If
                 Next
-                If PuntoVicino < Intorno / 2 Or Intorno <= 0 Then
-                    MsgBox("Punto ESistente" & vbCrLf & PuntoNome(Cx), MsgBoxStyle.OkOnly)
+                If DistanzaMinima < Intorno / 2 Or Intorno <= 0 Then
+                    MsgBox("Punto ESistente" & vbCrLf & PuntoNome(IndiceVicino), MsgBoxStyle.OkOnly)
                 Else
                     PuntoX(PuntoNumero) = IncrocioXX
                     PuntoY(PuntoNumero) = IncrocioYY
@@ -253,16 +253,16 @@ Module ConfiguraGrafica
                     SalvaModifiche()
                 End If
             Case Disegno_Punto_Top
-                PuntoVicino = 50000000
+                DistanzaMinima = 50000000
                 For Conta = 0 To PuntoTot - 1
                     Distanza = Math.Sqrt(Math.Pow((Punto(Conta).X1 - IncrocioXX), 2) + Math.Pow((Punto(Conta).Y1 - IncrocioYY), 2))
-                    If Distanza < PuntoVicino Then
-                        PuntoVicino = Distanza
-                        Cx = Conta
+                    If Distanza < DistanzaMinima Then
+                        DistanzaMinima = Distanza
+                        IndiceVicino = Conta
                     End If
                 Next
-                If PuntoVicino < Intorno / 2 Or Intorno <= 0 Then
-                    MsgBox("Punto ESistente" & vbCrLf & Punto(Cx).Nome, MsgBoxStyle.OkOnly)
+                If DistanzaMinima < Intorno / 2 Or Intorno <= 0 Then
+                    MsgBox("Punto ESistente" & vbCrLf & Punto(IndiceVicino).Nome, MsgBoxStyle.OkOnly)
                 Else
                     Dim n As String = Configura.NuovoNomePunto
                     Dim x As Double = IncrocioXX
@@ -624,7 +624,7 @@ Module ConfiguraGrafica
         Dim BaryX As Double
         Dim BaryY As Double
         Dim x1, x2, y1, y2, ax As Double
-        Dim Simbolo As Double
+        Dim AreaConSegno As Double
         Dim Baricentrostr As String
         Dim AreaS As String
         Dim conta1 As Long
@@ -680,13 +680,13 @@ Module ConfiguraGrafica
             y2 = PuntoY(AnteprimaContorno(Conta + 1))
 
             ax = x2 - x1
-            Simbolo = Simbolo + (y2 + y1) / 2 * ax
+            AreaConSegno = AreaConSegno + (y2 + y1) / 2 * ax
         Next Conta
         PuntoX(AnteprimaContorno(NumeroAnteprimaContorno)) = DX
         PuntoY(AnteprimaContorno(NumeroAnteprimaContorno)) = DY
         ' The minus sign is blanked and trimmed, so the area is stored unsigned and rounded to
         ' whole units, giving "100" for the square above.
-        AreaS = Trim(Replace(Format(Simbolo, "#########0"), "-", " "))
+        AreaS = Trim(Replace(Format(AreaConSegno, "#########0"), "-", " "))
 
         ' Builds a record 7 with ten names per line. The count includes the repeated first vertex,
         ' so a closed triangle is written as 4.
@@ -781,21 +781,21 @@ Module ConfiguraGrafica
     End Sub
     Public Sub TrovaPunto()
         Dim Conta As Integer
-        Dim PuntoVicino As Double
+        Dim DistanzaMinima As Double
         Dim Distanza As Double
-        Dim Cx As Integer
-        Cx = 0
+        Dim IndiceVicino As Integer
+        IndiceVicino = 0
         Conta = 0
         PuntoMouseX = IncrocioXX
         PuntoMouseY = IncrocioYY
         PuntoMouseZ = IncrocioZZ
         ' 50000000 stands for "no candidate yet". Archive points replace an extract point only
         ' when strictly closer, so ties keep the extract point.
-        PuntoVicino = 50000000
+        DistanzaMinima = 50000000
         For Conta = 0 To PuntoNumero - 1
             Distanza = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
-            If Distanza < PuntoVicino Then
-                PuntoVicino = Distanza
+            If Distanza < DistanzaMinima Then
+                DistanzaMinima = Distanza
                 PuntoMouseX = PuntoX(Conta)
                 PuntoMouseY = PuntoY(Conta)
                 PuntoMouseZ = 0
@@ -805,8 +805,8 @@ Module ConfiguraGrafica
         Next
         For Conta = 0 To ArchivioEntita.PuntoTot - 1
             Distanza = Math.Sqrt(Math.Pow((Punto(Conta).X1 - IncrocioXX), 2) + Math.Pow((Punto(Conta).Y1 - IncrocioYY), 2))
-            If Distanza < PuntoVicino Then
-                PuntoVicino = Distanza
+            If Distanza < DistanzaMinima Then
+                DistanzaMinima = Distanza
                 PuntoMouseNome = Punto(Conta).Nome
                 PuntoMouseX = Punto(Conta).X1
                 PuntoMouseY = Punto(Conta).Y1
@@ -816,7 +816,7 @@ Module ConfiguraGrafica
         Next
         ' With nothing within Intorno / 2 the cursor position is returned under the name "*".
         ' Unlike NuovoPunto, Intorno <= 0 does not force a snap here.
-        If PuntoVicino > Intorno / 2 Then
+        If DistanzaMinima > Intorno / 2 Then
             PuntoMouseNome = "*"
             PuntoMouseX = IncrocioXX
             PuntoMouseY = IncrocioYY

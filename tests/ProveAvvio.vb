@@ -70,7 +70,7 @@ Public Class ProveAvvio
     End Function
 
     <Fact>
-    Sub J0_LaRigaDiComandoApreIlFileNellaFinestraPrincipale()
+    Sub LaRigaDiComandoApreIlFileNellaFinestraPrincipale()
         Dim Nome = ScriviEstratto()
         Avvia(Nome, Sub(Casa, R) Assert.True(Directory.Exists(Path.Combine(Casa, "OK_Geo", "TEMP"))))
     End Sub

@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' Pregeo's files (J9-J16) opened from their menus, and the rules beneath: extract split and
+''' Pregeo's files opened from their menus, and the rules beneath: extract split and
 ''' rejoined, CSV columns and separators, the INQUADRAMENTO row.
 ''' </summary>
 Public Class ProvePregeo
@@ -62,7 +62,7 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J9_ModulisticaScriveIlLibrettoETrovaLEstrattoPerCodice()
+    Sub ModulisticaScriveIlLibrettoETrovaLEstrattoPerCodice()
         Dim Codice = "T" & Guid.NewGuid.ToString("N")
         Dim Estratti = Path.Combine(Pregeo.DrivePregeoProg, "pregeo", "estratti")
         Directory.CreateDirectory(Estratti)
@@ -113,7 +113,7 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J10_LibrettoDatDisegnaEstrattoEProposta()
+    Sub LibrettoDatDisegnaEstrattoEProposta()
         Dim Dat = Path.Combine(NuovaCartella(), "LIBRETTO.DAT")
         File.WriteAllText(Dat, LIBRETTO)
         File.WriteAllText(Path.ChangeExtension(Dat, "EMP"), String.Format(SEZIONE, "T1"))
@@ -132,7 +132,7 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J11_XYZConMappaPNGPosataDalSuoInquadramento()
+    Sub XYZConMappaPNGPosataDalSuoInquadramento()
         Dim Xyz = Path.Combine(NuovaCartella(), "PUNTI.XYZ")
         File.WriteAllText(Xyz, "PF01,1000.000,2000.000,0" & vbCrLf & "P2,1000.000,2040.000,0" & vbCrLf & "P3,1030.000,2040.000,0" & vbCrLf)
         Dim Mappa = MappaGeoreferenziata()
@@ -151,7 +151,7 @@ Public Class ProvePregeo
     ''' <summary>Both column orders (PNEQ, PENQ) with each separator: the point lands where it
     ''' should and the framing takes the first row's North and East.</summary>
     <Fact>
-    Sub J12_CSVNeiDueOrdiniConOgniSeparatore()
+    Sub CSVNeiDueOrdiniConOgniSeparatore()
         Dim Cartella = NuovaCartella()
         For Each Separatore In {",", ";", vbTab, "_", " "}
             For Each Ordine In {"PNEQ", "PENQ"}
@@ -178,7 +178,7 @@ Public Class ProvePregeo
     ''' <summary>A CSV with its georeferenced map: the map is placed and Zoom Tutto takes in map
     ''' and points.</summary>
     <Fact>
-    Sub J12_CSVConMappaGeoreferenziata()
+    Sub CSVConMappaGeoreferenziata()
         Dim Cartella = NuovaCartella()
         Dim Csv = Path.Combine(Cartella, "MAPPA.CSV")
         File.WriteAllText(Csv, "A1,1000.000,2000.000,0,SPIGOLO" & vbCrLf & "A2,1030.000,2040.000,0,SPIGOLO" & vbCrLf)
@@ -195,7 +195,7 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J13_IncollaDaFoglioDiCalcolo()
+    Sub IncollaDaFoglioDiCalcolo()
         Esegui(Sub()
                    ' Rows as spreadsheets copy them (CRLF) and as Linux programs do (LF).
                    For Each FineRiga In {vbCrLf, vbLf}
@@ -213,7 +213,7 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J13_AppuntiSenzaTestoLoDiceENonScriveNulla()
+    Sub AppuntiSenzaTestoLoDiceENonScriveNulla()
         Dim Testo As String = Nothing
         Esegui(Sub()
                    Clipboard.Clear()
@@ -227,7 +227,7 @@ Public Class ProvePregeo
 
     ''' <summary>The AGG: the first row becomes the header, the second gives the framing.</summary>
     <Fact>
-    Sub J14_AGGSenzaMappaLasciaSoloIPunti()
+    Sub AGGSenzaMappaLasciaSoloIPunti()
         Dim Agg = Path.Combine(NuovaCartella(), "PROVA.AGG")
         File.WriteAllText(Agg, "0|INTESTAZIONE AGG|" & vbCrLf & "8|PF01|1000.000|2000.000|1|" & vbCrLf & "8|P2|1030.000|2040.000|1|" & vbCrLf)
         Esegui(Sub()
@@ -260,12 +260,12 @@ Public Class ProvePregeo
     End Sub
 
     <Fact>
-    Sub J15_EstrattoSMP()
+    Sub EstrattoSMP()
         ApriSMPoXMP("SMP")
     End Sub
 
     <Fact>
-    Sub J16_EstrattoXMP()
+    Sub EstrattoXMP()
         ApriSMPoXMP("XMP")
     End Sub
 

@@ -1,6 +1,6 @@
 
 ''' <summary>
-''' The view (Ridisegna2) and jobs J1-J8. The box is fixed at 400 x 300 px: Zoom Tutto brings the
+''' The view (Ridisegna2) and the viewing commands. The box is fixed at 400 x 300 px: Zoom Tutto brings the
 ''' test extract (PNG from X 1990..2050, Y 990..1040, plus the unit CalcolaLimitiDisegno adds at
 ''' the top) to Scala 100/17 with CentroX 1986 and CentroY 1041, i.e. screen X =
 ''' (X - 1986) * 100 / 17 and screen Y = (1041 - Y) * 100 / 17.
