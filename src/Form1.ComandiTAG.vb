@@ -13,7 +13,7 @@ Partial Public Class Form1
         ' The sort is on the whole line, and names are right-aligned to a fixed width, so a
         ' shorter numeric name sorts before a longer one: "  9" comes before " 10".
         Elenco.Sort()
-        Dim CartellaTemp As String
+        Dim NomeFile As String
         Dim Testo As String
         For V = 0 To Elenco.Count - 1
             Testo = Testo & Elenco(V) & vbCrLf
@@ -23,8 +23,8 @@ Partial Public Class Form1
         ' The file is overwritten each time. ASCII encoding turns any non-ASCII character into
         ' "?".
         My.Computer.FileSystem.WriteAllText(CartellaOK_Geo & "\TEMP\INFO_ElencoPunti.TXT", Testo, False, System.Text.Encoding.ASCII)
-        CartellaTemp = CartellaOK_Geo & "\TEMP\INFO_ElencoPunti.TXT"
-        Process.Start("NOTEPAD.EXE", CartellaTemp)
+        NomeFile = CartellaOK_Geo & "\TEMP\INFO_ElencoPunti.TXT"
+        Process.Start("NOTEPAD.EXE", NomeFile)
     End Sub
     Public Sub EseguiComandoTAG()
         Dim Stringa As String
