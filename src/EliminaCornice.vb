@@ -11,14 +11,12 @@ Module EliminaCornice
     ''' </summary>
     Public Function EliminaCornice() As Boolean
         Dim BMP As New System.Drawing.Bitmap(Clipboard.GetImage)
-        Dim imageWidth As Integer = BMP.Width
-        Dim imageHeight As Integer = BMP.Height
-        Dim canvasWidth As Integer = imageWidth
-        Dim canvasHeight As Integer = imageHeight
+        Dim canvasWidth As Integer = BMP.Width
+        Dim canvasHeight As Integer = BMP.Height
         Dim newCorniceX1 As Integer = CorniceX1 + 18
         Dim newCorniceY1 As Integer = CorniceY1 + 17
-        Dim newImageSizeX As Integer = CorniceX2 + 17
-        Dim newImageSizeY As Integer = CorniceY2 + 17
+        Dim newCorniceX2 As Integer = CorniceX2 + 17
+        Dim newCorniceY2 As Integer = CorniceY2 + 17
 
         Dim bmp2 As New System.Drawing.Bitmap(canvasWidth, canvasHeight)
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp2)
@@ -26,7 +24,7 @@ Module EliminaCornice
         g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
         ' Source and destination rectangles match, so pixels keep their place. With CorniceX1=10,
         ' CorniceX2=5 and width 500, the copy starts at x 28 and is 450 wide.
-        g.DrawImage(BMP, New Rectangle(newCorniceX1, newCorniceY1, canvasWidth - (newCorniceX1 + newImageSizeX), canvasHeight - (newCorniceY1 + newImageSizeY)), New Rectangle(newCorniceX1, newCorniceY1, BMP.Width - (newCorniceX1 + newImageSizeX), BMP.Height - (newCorniceY1 + newImageSizeY)), GraphicsUnit.Pixel)
+        g.DrawImage(BMP, New Rectangle(newCorniceX1, newCorniceY1, canvasWidth - (newCorniceX1 + newCorniceX2), canvasHeight - (newCorniceY1 + newCorniceY2)), New Rectangle(newCorniceX1, newCorniceY1, BMP.Width - (newCorniceX1 + newCorniceX2), BMP.Height - (newCorniceY1 + newCorniceY2)), GraphicsUnit.Pixel)
 
         g.Dispose()
         Clipboard.SetImage(bmp2)
