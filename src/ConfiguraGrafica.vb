@@ -6,7 +6,7 @@ Module ConfiguraGrafica
     Public PennaParticelle As New Pen(Color.Green, 2)
     Public PennaFabbricati As New Pen(Color.Magenta, 4)
     Public PennaMisurate As New Pen(Color.DarkBlue, 1)
-    Public PennasCHEMA As New Pen(Color.Red, 1)
+    Public PennaSchema As New Pen(Color.Red, 1)
     Public PennaInfoArea As New Pen(Color.Crimson, 2)
     Public PennaMosaico As New Pen(Color.Orange, 1)
     Public PennaRasterSelezionato As New Pen(Color.Red, 3)
@@ -66,7 +66,7 @@ Module ConfiguraGrafica
     Public PrimoPuntoNome As String
     Public SecondoPuntoNome As String
     Public TerzoPuntoNome As String
-    Public StringaPubblica As String
+    Public NomeNuovaParticella As String
     Public NumeroAnteprimaContorno As Integer
     ''' <summary>
     ''' Indices into PuntoX/PuntoY of the outline being drawn, 0 to 10000. Only the first
@@ -264,12 +264,7 @@ Module ConfiguraGrafica
                 If DistanzaMinima < Intorno / 2 Or Intorno <= 0 Then
                     MsgBox("Punto ESistente" & vbCrLf & Punto(IndiceVicino).Nome, MsgBoxStyle.OkOnly)
                 Else
-                    Dim n As String = Configura.NuovoNomePunto
-                    Dim x As Double = IncrocioXX
-                    Dim y As Double = IncrocioYY
-                    Dim z As Double = 0
-                    Dim d As String = Configura.NuovaDescrizione
-                    Form1.AggiungiPunto(n, x, y, z, d)
+                    Form1.AggiungiPunto(Configura.NuovoNomePunto, IncrocioXX, IncrocioYY, 0, Configura.NuovaDescrizione)
                     IncrementaNuovoNome()
                 End If
         End Select
@@ -625,7 +620,7 @@ Module ConfiguraGrafica
         Dim BaryY As Double
         Dim x1, x2, y1, y2, ax As Double
         Dim AreaConSegno As Double
-        Dim Baricentrostr As String
+        Dim TestoContorno As String
         Dim AreaS As String
         Dim conta1 As Long
         Dim PiuTesto As Object
@@ -641,11 +636,11 @@ Module ConfiguraGrafica
         BaryY = BaryY / NumeroAnteprimaContorno
         XParticella(NumeroParticelle) = BaryX
         YParticella(NumeroParticelle) = BaryY
-        NParticella(NumeroParticelle) = StringaPubblica
+        NParticella(NumeroParticelle) = NomeNuovaParticella
 
         NumeroParticelle = NumeroParticelle + 1
         'Se contiene un'area di demolizione allora mettiti le linee sul layer Demolizioni
-        If InStr(StringaPubblica, "+") > 0 Then
+        If InStr(NomeNuovaParticella, "+") > 0 Then
             For Conta = 0 To NumeroAnteprimaContorno - 2
                 LineaFabb1(NumeroFabb) = AnteprimaContorno(Conta)
                 LineaFabb2(NumeroFabb) = AnteprimaContorno(Conta + 1)
@@ -690,34 +685,34 @@ Module ConfiguraGrafica
 
         ' Builds a record 7 with ten names per line. The count includes the repeated first vertex,
         ' so a closed triangle is written as 4.
-        Baricentrostr = "7|" & NumeroAnteprimaContorno.ToString & "|"
+        TestoContorno = "7|" & NumeroAnteprimaContorno.ToString & "|"
         conta1 = 1
         For Conta = 0 To NumeroAnteprimaContorno - 1
-            Baricentrostr &= PuntoNome(AnteprimaContorno(Conta)) & "|"
+            TestoContorno &= PuntoNome(AnteprimaContorno(Conta)) & "|"
             conta1 = conta1 + 1
             If conta1 > 10 Then
-                Baricentrostr &= vbCrLf
+                TestoContorno &= vbCrLf
                 conta1 = 1
             End If
         Next Conta
-        Baricentrostr &= vbCrLf
+        TestoContorno &= vbCrLf
         ' When the count is a multiple of ten, the break after the tenth name and the final break
         ' would make an empty line, so the pair is collapsed here.
-        Baricentrostr = Replace(Baricentrostr, vbCrLf & vbCrLf, vbCrLf)
-        PiuTesto = Split(Baricentrostr, vbCrLf)
+        TestoContorno = Replace(TestoContorno, vbCrLf & vbCrLf, vbCrLf)
+        PiuTesto = Split(TestoContorno, vbCrLf)
         ' Only the first line carries "NC|", the name twice and the area. For 12 names you get
         ' "7|12|n1|...|n10|NC|P|P|100|" and then "7|0|n11|n12|NC|".
-        PiuTesto(0) = PiuTesto(0) & "NC|" & StringaPubblica & "|" & StringaPubblica & "|" & AreaS & "|"
+        PiuTesto(0) = PiuTesto(0) & "NC|" & NomeNuovaParticella & "|" & NomeNuovaParticella & "|" & AreaS & "|"
         ' The loop stops at UBound - 1 because the trailing vbCrLf leaves an empty last element,
         ' which must not get a prefix.
         For Conta = 1 To UBound(PiuTesto) - 1
             PiuTesto(Conta) = "7|0|" & PiuTesto(Conta) & "NC|"
         Next
-        Baricentrostr = Join(PiuTesto, vbCrLf)
+        TestoContorno = Join(PiuTesto, vbCrLf)
 
         ' Every comma in the record becomes a dot, including any comma in a point name or in
-        ' StringaPubblica.
-        TempNuoviContorni &= Replace(Baricentrostr, ",", ".")
+        ' NomeNuovaParticella.
+        TempNuoviContorni &= Replace(TestoContorno, ",", ".")
         NumeroAnteprimaContorno = 0
     End Sub
     Public Sub ZoomPiu()
@@ -783,8 +778,6 @@ Module ConfiguraGrafica
         Dim Conta As Integer
         Dim DistanzaMinima As Double
         Dim Distanza As Double
-        Dim IndiceVicino As Integer
-        IndiceVicino = 0
         Conta = 0
         PuntoMouseX = IncrocioXX
         PuntoMouseY = IncrocioYY

@@ -22,7 +22,7 @@ Partial Public Class Form1
             ArchivioEntita.StatiAnnullaIndice += 1
             NumeroParticelle = 0
             PuntoNumero = 0
-            NumeroFabb = 0 : NumeroLinee = 0 : NumeroLineeTrat = 0 : NumeroMisurate = 0 : NumeroSchemA = 0 : NumeroLineeTrat = 0 : NumeroLineeP = 0
+            NumeroFabb = 0 : NumeroLinee = 0 : NumeroLineeTrat = 0 : NumeroMisurate = 0 : NumeroSchema = 0 : NumeroLineeTrat = 0 : NumeroLineeP = 0
             Proposta = "" : Libretto = ""
             Pregeo.LibrettoSplit.Estratto = ArchivioEntita.StatiAnnulla(ArchivioEntita.StatiAnnullaIndice)
             EMP = Pregeo.LibrettoSplit.Estratto

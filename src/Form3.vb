@@ -4,7 +4,7 @@ Public Class Form3
         ' The name of the closed outline makes the 7| row (a "+" makes it a building), saved with
         ' the new points; the drawing is reloaded from the saved extract, so the new sides carry the
         ' parcel's name like the others.
-        StringaPubblica = TextBox1.Text
+        NomeNuovaParticella = TextBox1.Text
         CalcolaPosizioneNomeParticella()
         SalvaModifiche()
         AzzeraVariabili2()

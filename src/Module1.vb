@@ -96,7 +96,7 @@ Module Module1
     Public NumeroFabb As Integer
     Public NumeroLineeP As Integer
     Public NumeroMisurate As Integer
-    Public NumeroSchemA As Integer
+    Public NumeroSchema As Integer
     Public CentroX As Double
     Public CentroY As Double
     Public FabbricatoSiNo As Integer
@@ -1057,7 +1057,7 @@ Sub CaricaEstrattoOriginale()
         For i = 0 To PuntoNumero - 1
 
             If Trim(PuntoNome(i)) = Trim(NomeModifica) Then
-                Schema1(NumeroSchemA) = i
+                Schema1(NumeroSchema) = i
                 a = 1
             End If
         Next
@@ -1066,9 +1066,9 @@ Sub CaricaEstrattoOriginale()
 
         For k = 0 To PuntoNumero - 1
             If Trim(PuntoNome(k)) = Trim(NomeModifica) Then
-                Schema2(NumeroSchemA) = k
+                Schema2(NumeroSchema) = k
                 a = a + 1
-                If a = 2 Then NumeroSchemA = NumeroSchemA + 1
+                If a = 2 Then NumeroSchema = NumeroSchema + 1
             End If
         Next
 
@@ -1393,7 +1393,7 @@ Sub AzzeraVariabili()
         NumeroLinee = 0
         NumeroLineeTrat = 0
         NumeroMisurate = 0
-        NumeroSchemA = 0
+        NumeroSchema = 0
         NumeroLineeTrat = 0
         NumeroLineeP = 0
         MancaImmagine = 0
@@ -1430,7 +1430,7 @@ Sub AzzeraVariabili2()
     NumeroLinee = 0
     NumeroLineeTrat = 0
     NumeroMisurate = 0
-    NumeroSchemA = 0
+    NumeroSchema = 0
     NumeroLineeTrat = 0
     NumeroLineeP = 0
 
@@ -1594,7 +1594,7 @@ Sub Rigenerazione()
 
         Next
 
-        For Blocchetto = 0 To NumeroSchemA - 1
+        For Blocchetto = 0 To NumeroSchema - 1
 
             Linea(LineaTot).X1 = PuntoX(Schema1(Blocchetto))
             Linea(LineaTot).Y1 = PuntoY(Schema1(Blocchetto))

@@ -58,8 +58,8 @@ Module Ridisegna
             For I = 0 To NumeroMisurate - 1
                 Segmento(G, PennaMisurate, Misurate1(I), Misurate2(I))
             Next
-            For I = 0 To NumeroSchemA - 1
-                Segmento(G, PennasCHEMA, Schema1(I), Schema2(I))
+            For I = 0 To NumeroSchema - 1
+                Segmento(G, PennaSchema, Schema1(I), Schema2(I))
             Next
         End If
 
