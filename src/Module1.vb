@@ -148,8 +148,7 @@ Sub ApriEstratto()
         If File.Exists(CartellaOK_Geo & "\TEMP\EX_JPG.PNG") Then
             ' The current image is released first, because GDI+ keeps a file locked while a Bitmap
             ' loaded from it exists.
-            If BitMap Is Nothing Then
-            Else
+            If BitMap IsNot Nothing Then
                 BitMap.Dispose()
             End If
             Kill(CartellaOK_Geo & "\TEMP\EX_JPG.PNG")
@@ -161,8 +160,7 @@ Sub ApriEstratto()
         NomeEstrattoTemp = Estratto
         Estratto = Path.GetFullPath(CartellaOK_Geo & "\TEMP\EX_TIF.PNG")
         If System.IO.File.Exists(CartellaOK_Geo & "\TEMP\EX_TIF.PNG") Then
-            If BitMap Is Nothing Then
-            Else
+            If BitMap IsNot Nothing Then
                 BitMap.Dispose()
             End If
             Kill(CartellaOK_Geo & "\TEMP\EX_TIF.PNG")
@@ -254,11 +252,10 @@ End Sub
 
 Sub ApriEstrattoXYZ()
 
-    Dim EstrattoXYZ, Commando, Estratto, Inquadramento As String
+    Dim EstrattoXYZ, Commando, Inquadramento As String
     Dim Split, Match
     Dim OFileDialog As OpenFileDialog
 
-    Estratto = ""
     OFileDialog = New OpenFileDialog()
 
     EliminaEstrattoInDocumenti()
@@ -297,10 +294,10 @@ Sub ApriEstrattoXYZ()
         ' Names containing "PF" get a fixed tail. Other names are written with code 1 and the name
         ' repeated.
         If InStr(Match(0), "PF") > 0 Then
-            Commando = "8|" & Trim(Match(0)) & "|" & Trim(Match(1)) & "|" & Trim(Match(2)) & "|101|SF NW|52|E515,9990,0|22-11-2013|2013424672|"
+            Split(i) = "8|" & Trim(Match(0)) & "|" & Trim(Match(1)) & "|" & Trim(Match(2)) & "|101|SF NW|52|E515,9990,0|22-11-2013|2013424672|"
 
         Else
-            Commando = "8|" & Trim(Match(0)) & "|" & Trim(Match(1)) & "|" & Trim(Match(2)) & "|1|" & Trim(Match(0) & "|")
+            Split(i) = "8|" & Trim(Match(0)) & "|" & Trim(Match(1)) & "|" & Trim(Match(2)) & "|1|" & Trim(Match(0) & "|")
 
         End If
 
@@ -310,8 +307,6 @@ Sub ApriEstrattoXYZ()
             Inquadramento = Trim(Match(1)) & "|" & Trim(Match(2))
         End If
 
-        Split(i) = Commando
-
     Next
 
     EstrattoXYZ = Join(Split, vbCrLf)
@@ -319,10 +314,8 @@ Sub ApriEstrattoXYZ()
 
     EstrattoXYZ = EstrattoXYZ & "6|INQUADRAMENTO|" & Inquadramento & "|" & "1|0|0|0|" & vbCrLf
 
-    Estratto = EstrattoXYZ
-
     Commando = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
-    My.Computer.FileSystem.WriteAllText(Commando, Estratto, False, System.Text.Encoding.ASCII)
+    My.Computer.FileSystem.WriteAllText(Commando, EstrattoXYZ, False, System.Text.Encoding.ASCII)
 
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
         ImportaMappaPNG()
@@ -345,13 +338,12 @@ End Sub
 
 Sub ApriEstrattoCSV()
 
-    Dim EstrattoCSV, Commando, Estratto, Inquadramento As String
+    Dim EstrattoCSV, Commando, Inquadramento As String
     Dim Split, Match
     Dim OFileDialog As OpenFileDialog
     Dim Divisore As String = ","
     Dim k As Integer
 
-    Estratto = ""
     OFileDialog = New OpenFileDialog()
 
     AzzeraVariabili()
@@ -441,17 +433,15 @@ Sub ApriEstrattoCSV()
             Case 0
                 ' The fields are ordered so that field 3, read back as X, matches Punto(k).X1
                 ' above.
-                Commando = "8|" & Trim(Match(0)) & "|" & Trim(Match(1)) & "|" & Trim(Match(2)) & "|" & Trim(Match(3) & "|")
+                Split(i) = "8|" & Trim(Match(0)) & "|" & Trim(Match(1)) & "|" & Trim(Match(2)) & "|" & Trim(Match(3) & "|")
             Case 1
-                Commando = "8|" & Trim(Match(0)) & "|" & Trim(Match(2)) & "|" & Trim(Match(1)) & "|" & Trim(Match(3) & "|")
+                Split(i) = "8|" & Trim(Match(0)) & "|" & Trim(Match(2)) & "|" & Trim(Match(1)) & "|" & Trim(Match(3) & "|")
         End Select
 
         If i = 0 Then
             ' North then East, in the same order as the point row above.
             Inquadramento = Trim(Match(1 + TipologiaCSV)) & "|" & Trim(Match(2 - TipologiaCSV))
         End If
-
-        Split(i) = Commando
 
     Next
 
@@ -460,11 +450,9 @@ Sub ApriEstrattoCSV()
 
     EstrattoCSV = EstrattoCSV & "6|INQUADRAMENTO|" & Inquadramento & "|" & "1|0|0|0|" & vbCrLf
 
-    Estratto = EstrattoCSV
-
     Commando = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
 
-    My.Computer.FileSystem.WriteAllText(Commando, Estratto, False, System.Text.Encoding.ASCII)
+    My.Computer.FileSystem.WriteAllText(Commando, EstrattoCSV, False, System.Text.Encoding.ASCII)
 
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
         ImportaMappaPNG()
@@ -1401,8 +1389,7 @@ Sub AzzeraVariabili()
         EMP = ""
         Proposta = ""
 
-        If BitMap Is Nothing Then
-        Else
+        If BitMap IsNot Nothing Then
             BitMap.Dispose()
             BitMap = Nothing
         End If
