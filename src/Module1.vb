@@ -1490,7 +1490,7 @@ Sub EliminaEstrattoInDocumenti()
 End Sub
 
 Sub CreaEstrattodaEXCEL()
-    Dim TestoModifica, Estratto, Testo, EstrattoTempEMP As String
+    Dim Estratto, Testo, EstrattoTempEMP As String
     Dim TempEstratto
 
     If Clipboard.ContainsText = False Then
@@ -1521,11 +1521,8 @@ Sub CreaEstrattodaEXCEL()
     AzzeraVariabili()
     EliminaEstrattoInDocumenti()
 
-    TestoModifica = EstrattoTempEMP
-
     Estratto = Path.GetFullPath(CartellaOK_Geo & "\Estratto.EMP")
-    EstrattoTempEMP = Estratto
-    My.Computer.FileSystem.WriteAllText(Estratto, TestoModifica, False, System.Text.Encoding.ASCII)
+    My.Computer.FileSystem.WriteAllText(Estratto, EstrattoTempEMP, False, System.Text.Encoding.ASCII)
 
     If MsgBox("Vuoi associare una Mappa PNG Georeferenziata?", MsgBoxStyle.YesNo, "Associare Mappa PNG Georefernziata") = MsgBoxResult.Yes Then
 
@@ -1538,9 +1535,7 @@ Sub CreaEstrattodaEXCEL()
 
     End If
 
-    ' With no local Commando here, this sets the module variable, so ApriEstratto opens the file
-    ' just written.
-    Commando = EstrattoTempEMP
+    Module1.Commando = Estratto
 
     ApriEstratto()
     CaricaEstrattoOriginale()
