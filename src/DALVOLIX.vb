@@ -137,10 +137,10 @@ Public Class DALVOLIX
         End If
 
         'Il mappale o il foglio al quale attribuire l'estratto
-        Dim value1 As String = ListaImmagini.SelectedItem.ToString()
+        Dim NomeImmagine As String = ListaImmagini.SelectedItem.ToString()
 
         ' Combina l'URL base con il valore della casella di testo
-        Dim fullUrl As String = url & ListaCartelle.SelectedItem.ToString() + "/" & value1
+        Dim fullUrl As String = url & ListaCartelle.SelectedItem.ToString() + "/" & NomeImmagine
 
         ' Scarica il file come stream
         Using client As New WebClient()
@@ -152,13 +152,11 @@ Public Class DALVOLIX
             End Try
         End Using
 
-        Dim estensione As String
         Dim NomeFile As String
         Dim URLCompleto As String
 
         ' Modifica dell'estensione a .EMP
-        estensione = "EMP"
-        NomeFile = Path.ChangeExtension(value1, estensione)
+        NomeFile = Path.ChangeExtension(NomeImmagine, "EMP")
 
         ' Combina l'URL base con il valore della casella di testo e aggiunge l'estensione .EMP
         URLCompleto = url & ListaCartelle.SelectedItem.ToString() + "/" & NomeFile
