@@ -27,10 +27,8 @@ Partial Public Class Form1
         Process.Start("NOTEPAD.EXE", NomeFile)
     End Sub
     Public Sub EseguiComandoTAG()
-        Dim Stringa As String
         ' Tags match regardless of case. An unknown tag matches no case and does nothing.
-        Stringa = UCase(ComandoTAG)
-        Select Case Stringa
+        Select Case UCase(ComandoTAG)
             Case "INFO_AREA"
                 Pregeo.ListaGaussx.Clear()
                 Pregeo.ListaGaussy.Clear()

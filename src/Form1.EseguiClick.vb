@@ -114,8 +114,8 @@ Partial Public Class Form1
                 End If
                 EsplodiEstratto()
                 Riga = ""
-                For Each Nome In Split(LibrettoSplit.Estratto8, vbCrLf)
-                    If Nome <> "" And Split(Nome & "|", "|")(1) <> PuntoMouseNome Then Riga &= Nome & vbCrLf
+                For Each RigaPunto As String In Split(LibrettoSplit.Estratto8, vbCrLf)
+                    If RigaPunto <> "" And Split(RigaPunto & "|", "|")(1) <> PuntoMouseNome Then Riga &= RigaPunto & vbCrLf
                 Next
                 LibrettoSplit.Estratto8 = Riga
                 CambiaContorni("|" & PuntoMouseNome & "|", "|")
