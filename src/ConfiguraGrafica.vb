@@ -185,8 +185,8 @@ Module ConfiguraGrafica
         Dim Distanza As Double
         Dim IndiceVicino As Integer = 0
         Conta = 0
-        ' The search is seeded with point 0 and IndiceVicino = 0, so point 0 is read even when PuntoNumero
-        ' is 0.
+        ' The search is seeded with point 0 and IndiceVicino = 0, so point 0 is read even when
+        ' PuntoNumero is 0.
         DistanzaMinima = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
         For Conta = 0 To PuntoNumero - 1
             Distanza = Math.Sqrt(Math.Pow((PuntoX(Conta) - IncrocioXX), 2) + Math.Pow((PuntoY(Conta) - IncrocioYY), 2))
